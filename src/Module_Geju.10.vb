@@ -303,9 +303,9 @@ exitGJ:
         ' "暂无" marks a pattern with no online entry. Any other value is appended after the
         ' commentary.
         If selectGejuOnlineurl = "暂无" Then
-            SubMain.Form_Geju_Detail.RichTextBox_Xifeng.Text = selectGejuXifeng
+            SubMain.Form_Geju_Detail.RichTextBox_Lorlavia.Text = selectGejuXifeng
         Else
-            SubMain.Form_Geju_Detail.RichTextBox_Xifeng.Text = selectGejuXifeng & vbCrLf _
+            SubMain.Form_Geju_Detail.RichTextBox_Lorlavia.Text = selectGejuXifeng & vbCrLf _
                 & vbCrLf & "在线查看西风独醉对" & selectGejuName & "的详细解读，请点击：" & vbCrLf _
                 & "" & selectGejuOnlineurl & vbCrLf & ""
         End If

@@ -516,5 +516,20 @@ yinjieyangsheng_:
         End If
     End Sub
 
+    Private Sub WuzhuanwangGe()
+    End Sub
+
+    Private Sub WuxingcaiguanzhuanwangGe()
+    End Sub
+
+    Private Sub TujurunxiaGe()
+    End Sub
+
+    Private Sub RiluguishiGe()
+    End Sub
+
+    Private Sub RiluguishiGe_Qingyundelu()
+    End Sub
+
 End Module
 End Namespace

@@ -2,10 +2,6 @@ Namespace telneria
 Partial Public Class Plate_Main_Form
     Inherits Form
 
-    '用API使Form控件重绘时不刷新
-    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As String) As Integer
-    Private DescribeXK1 As String, DescribeXK2 As String, DescribeXK3 As String,
-            DescribeXK4 As String, DescribeXK5 As String, DescribeXK6 As String '定义存放悬空天干五行的Label，注意一下label不存在数组中。
 
     ''' <summary>
     ''' The hovered label's name selects its void description. The popup is placed just right of
@@ -138,7 +134,7 @@ Partial Public Class Plate_Main_Form
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem_Save_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem_Save_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_Save.Click
         If ChungzPaipan_inputForm.Visible = False Then
             PersonInfo_Frm.Show()
             Save_PersonalData_form.Show()
@@ -147,7 +143,7 @@ Partial Public Class Plate_Main_Form
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem_Birthday_Inputquickly_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem_Birthday_Inputquickly_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_Birthday_Inputquickly.Click
         Form_Birthday_Quickly.Show()
     End Sub
 

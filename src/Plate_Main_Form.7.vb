@@ -2,18 +2,6 @@ Namespace telneria
 Partial Public Class Plate_Main_Form
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' The old* fields are a snapshot taken in ComboBox_Input_KeyDown, before the combo box applies
-    ''' an arrow key. ComboBox_Input_KeyUp compares against them to tell whether the step crossed a
-    ''' month, year or range edge.
-    ''' </summary>
-    Private DXyunSelectChangeStatus As Boolean,
-            ComboxEenterKeyStaus As Boolean,
-            oldKeyCode As Integer,
-            oldYear As Integer, oldMonth As Integer, oldDay As Integer, oldHour As Integer,
-            oldDayCount As Integer,
-            KeyTypeNumber As Boolean,
-            nowMouseWheel As Boolean
 
 
 
