@@ -327,9 +327,10 @@ Public Class Frm_Input_GZ
         Dim res As Integer = MessageBox.Show("您将要删除选定单元格对应的排盘数据，数据删除后不能恢复，真的要删除吗？", "删除确认", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         Select Case res
             Case DialogResult.OK
-                ' Removing the bound row marks its DataRow as deleted. This must happen before
+                ' Deleting the bound row marks its DataRow as deleted (Mono's RemoveAt leaves the
+                ' DataRow alone). This must happen before
                 ' Savedate, or GetChanges finds nothing to send.
-                DataGridView_Savedata.Rows.RemoveAt(DataGridView_Savedata.CurrentRow.Index)  '删除数据库行
+                CType(DataGridView_Savedata.CurrentRow.DataBoundItem, DataRowView).Delete()  '删除数据库行
                 Savedate()      '重新更新数据库
             Case DialogResult.Cancel
         End Select

@@ -307,9 +307,10 @@ ContinueFunction:
     Private Sub ToolStripMenuItem_Delete_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_Delete.Click
         Dim Result As DialogResult = MessageBox.Show("您将要删除选定单元格对应的排盘数据，数据删除后不能恢复，真的要删除吗？", "删除确认", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If Result = DialogResult.OK Then
-            ' The row must be removed before Savedate runs. In the other order Savedate finds no
+            ' The bound DataRow must be deleted (Mono's RemoveAt leaves it alone) before Savedate
+            ' runs. In the other order Savedate finds no
             ' pending change and writes nothing.
-            DataGridView_Savedata.Rows.RemoveAt(DataGridView_Savedata.CurrentRow.Index)
+            CType(DataGridView_Savedata.CurrentRow.DataBoundItem, DataRowView).Delete()
             Savedate()
         End If
     End Sub

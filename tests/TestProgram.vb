@@ -7,10 +7,15 @@ Namespace telneria.Tests
 ''' <summary>
 ''' Starts the program once per test run through its own Sub main, on an STA thread that then
 ''' keeps Application.Run's message loop going; tests run their steps on that thread with OnUI.
+''' Message boxes the program shows are answered with AnswerToMessages, closed, and their texts
+''' kept in Messages.
 ''' </summary>
 Public Module TestProgram
     Private started As Boolean
     Private startFailure As Exception
+    Private messageCloser As Timer
+    Public ReadOnly Messages As New List(Of String)
+    Public AnswerToMessages As DialogResult = DialogResult.OK
 
     Public Sub Start()
         If started Then Return
@@ -42,6 +47,19 @@ Public Module TestProgram
         Loop
         If startFailure IsNot Nothing Then Throw New Exception("start failed", startFailure)
         Assert.True(SubMain.Main_Window.Visible, "the main window did not open")
+        messageCloser = New Timer(Sub() SubMain.Main_Window.BeginInvoke(New Action(AddressOf CloseMessageBoxes)), Nothing, 300, 300)
+    End Sub
+
+    Private Sub CloseMessageBoxes()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                SyncLock Messages
+                    Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                End SyncLock
+                f.DialogResult = AnswerToMessages
+                f.Close()
+            End If
+        Next
     End Sub
 
     ''' <summary>Runs a step on the program's UI thread and hands back its exception, if any.</summary>
