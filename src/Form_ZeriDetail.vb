@@ -1258,7 +1258,10 @@ Public Class Form_ZeriDetail
         Call WriteTo_Zeririshu()
     End Sub
 
-    Public Declare Sub Sleep Lib "kernel32" Alias "Sleep" (ByVal milliseconds As Long)
+    ' kernel32 的 Sleep 在 Mono 上无法加载，改用 Thread.Sleep（同名同参数）。
+    Public Shared Sub Sleep(ByVal milliseconds As Long)
+        Threading.Thread.Sleep(CInt(milliseconds))
+    End Sub
 #End Region
 
 

@@ -8,7 +8,10 @@ Namespace telneria
 ''' </summary>
 Public Class word_Xiangpi
     Dim TargetFile As String
-    Public Declare Sub Sleep Lib "kernel32" (ByVal milliseconds As Long)
+    ' kernel32 的 Sleep 在 Mono 上无法加载，改用 Thread.Sleep（同名同参数）。
+    Public Shared Sub Sleep(ByVal milliseconds As Long)
+        Threading.Thread.Sleep(CInt(milliseconds))
+    End Sub
 
 
     ''' <summary>

@@ -1,0 +1,1 @@
+CREATE TABLE ZeriData (id INTEGER PRIMARY KEY AUTOINCREMENT, 序号 TEXT, 姓名 TEXT, 性别 TEXT, 省 TEXT, 市 TEXT, 县 TEXT, 时间信息 TEXT, 四柱干支 TEXT, 公历生日 TEXT, 格局 TEXT, 强弱旺衰 TEXT, 五行 TEXT, 综合评价 TEXT, 优点 TEXT, 不足 TEXT, 特别说明 TEXT);
