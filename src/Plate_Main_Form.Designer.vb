@@ -238,9 +238,9 @@ Partial Class Plate_Main_Form
         Me.Label_HuankongYear.BackColor = System.Drawing.Color.White
         Me.Label_HuankongYear.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_HuankongYear.ForeColor = System.Drawing.Color.Red
-        Me.Label_HuankongYear.Location = New System.Drawing.Point(191, 240)
+        Me.Label_HuankongYear.Location = New System.Drawing.Point(187, 239)
         Me.Label_HuankongYear.Name = "Label_HuankongYear"
-        Me.Label_HuankongYear.Size = New System.Drawing.Size(12, 16)
+        Me.Label_HuankongYear.Size = New System.Drawing.Size(16, 18)
         Me.Label_HuankongYear.Text = ""
         '
         'Label_HuankongMonth
@@ -248,9 +248,9 @@ Partial Class Plate_Main_Form
         Me.Label_HuankongMonth.BackColor = System.Drawing.Color.White
         Me.Label_HuankongMonth.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_HuankongMonth.ForeColor = System.Drawing.Color.Red
-        Me.Label_HuankongMonth.Location = New System.Drawing.Point(277, 240)
+        Me.Label_HuankongMonth.Location = New System.Drawing.Point(273, 239)
         Me.Label_HuankongMonth.Name = "Label_HuankongMonth"
-        Me.Label_HuankongMonth.Size = New System.Drawing.Size(12, 16)
+        Me.Label_HuankongMonth.Size = New System.Drawing.Size(16, 18)
         Me.Label_HuankongMonth.Text = ""
         '
         'Label_HuankongDay
@@ -258,9 +258,9 @@ Partial Class Plate_Main_Form
         Me.Label_HuankongDay.BackColor = System.Drawing.Color.White
         Me.Label_HuankongDay.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_HuankongDay.ForeColor = System.Drawing.Color.Red
-        Me.Label_HuankongDay.Location = New System.Drawing.Point(363, 240)
+        Me.Label_HuankongDay.Location = New System.Drawing.Point(359, 239)
         Me.Label_HuankongDay.Name = "Label_HuankongDay"
-        Me.Label_HuankongDay.Size = New System.Drawing.Size(12, 16)
+        Me.Label_HuankongDay.Size = New System.Drawing.Size(16, 18)
         Me.Label_HuankongDay.Text = ""
         '
         'Label_HuankongTime
@@ -268,9 +268,9 @@ Partial Class Plate_Main_Form
         Me.Label_HuankongTime.BackColor = System.Drawing.Color.White
         Me.Label_HuankongTime.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_HuankongTime.ForeColor = System.Drawing.Color.Red
-        Me.Label_HuankongTime.Location = New System.Drawing.Point(449, 240)
+        Me.Label_HuankongTime.Location = New System.Drawing.Point(445, 239)
         Me.Label_HuankongTime.Name = "Label_HuankongTime"
-        Me.Label_HuankongTime.Size = New System.Drawing.Size(12, 16)
+        Me.Label_HuankongTime.Size = New System.Drawing.Size(16, 18)
         Me.Label_HuankongTime.Text = ""
         '
         'Label_HuankongYun
@@ -278,9 +278,9 @@ Partial Class Plate_Main_Form
         Me.Label_HuankongYun.BackColor = System.Drawing.Color.White
         Me.Label_HuankongYun.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_HuankongYun.ForeColor = System.Drawing.Color.Red
-        Me.Label_HuankongYun.Location = New System.Drawing.Point(541, 240)
+        Me.Label_HuankongYun.Location = New System.Drawing.Point(537, 239)
         Me.Label_HuankongYun.Name = "Label_HuankongYun"
-        Me.Label_HuankongYun.Size = New System.Drawing.Size(12, 16)
+        Me.Label_HuankongYun.Size = New System.Drawing.Size(16, 18)
         Me.Label_HuankongYun.Text = ""
         '
         'Label_HuankongLiunian
@@ -288,9 +288,9 @@ Partial Class Plate_Main_Form
         Me.Label_HuankongLiunian.BackColor = System.Drawing.Color.White
         Me.Label_HuankongLiunian.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_HuankongLiunian.ForeColor = System.Drawing.Color.Red
-        Me.Label_HuankongLiunian.Location = New System.Drawing.Point(633, 240)
+        Me.Label_HuankongLiunian.Location = New System.Drawing.Point(629, 239)
         Me.Label_HuankongLiunian.Name = "Label_HuankongLiunian"
-        Me.Label_HuankongLiunian.Size = New System.Drawing.Size(12, 16)
+        Me.Label_HuankongLiunian.Size = New System.Drawing.Size(16, 18)
         Me.Label_HuankongLiunian.Text = ""
         '
         'Label_Remark_Dayun
@@ -298,9 +298,9 @@ Partial Class Plate_Main_Form
         Me.Label_Remark_Dayun.BackColor = System.Drawing.Color.White
         Me.Label_Remark_Dayun.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_Remark_Dayun.ForeColor = System.Drawing.Color.Red
-        Me.Label_Remark_Dayun.Location = New System.Drawing.Point(543, 43)
+        Me.Label_Remark_Dayun.Location = New System.Drawing.Point(539, 42)
         Me.Label_Remark_Dayun.Name = "Label_Remark_Dayun"
-        Me.Label_Remark_Dayun.Size = New System.Drawing.Size(11, 16)
+        Me.Label_Remark_Dayun.Size = New System.Drawing.Size(16, 18)
         Me.Label_Remark_Dayun.Text = ""
         '
         'Label_Remark_Liunian
@@ -308,9 +308,9 @@ Partial Class Plate_Main_Form
         Me.Label_Remark_Liunian.BackColor = System.Drawing.Color.White
         Me.Label_Remark_Liunian.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_Remark_Liunian.ForeColor = System.Drawing.Color.Red
-        Me.Label_Remark_Liunian.Location = New System.Drawing.Point(635, 43)
+        Me.Label_Remark_Liunian.Location = New System.Drawing.Point(631, 42)
         Me.Label_Remark_Liunian.Name = "Label_Remark_Liunian"
-        Me.Label_Remark_Liunian.Size = New System.Drawing.Size(11, 16)
+        Me.Label_Remark_Liunian.Size = New System.Drawing.Size(16, 18)
         Me.Label_Remark_Liunian.Text = ""
         '
         'Label_selDayun
@@ -320,7 +320,7 @@ Partial Class Plate_Main_Form
         Me.Label_selDayun.ForeColor = System.Drawing.Color.Gray
         Me.Label_selDayun.Location = New System.Drawing.Point(504, 43)
         Me.Label_selDayun.Name = "Label_selDayun"
-        Me.Label_selDayun.Size = New System.Drawing.Size(38, 16)
+        Me.Label_selDayun.Size = New System.Drawing.Size(34, 16)
         Me.Label_selDayun.Text = ""
         '
         'Label_selLiunian
@@ -330,7 +330,7 @@ Partial Class Plate_Main_Form
         Me.Label_selLiunian.ForeColor = System.Drawing.Color.Gray
         Me.Label_selLiunian.Location = New System.Drawing.Point(596, 43)
         Me.Label_selLiunian.Name = "Label_selLiunian"
-        Me.Label_selLiunian.Size = New System.Drawing.Size(38, 16)
+        Me.Label_selLiunian.Size = New System.Drawing.Size(34, 16)
         Me.Label_selLiunian.Text = ""
         '
         'ComboBox_Yun
