@@ -2,7 +2,7 @@ Namespace telneria
 Partial Public Class Frm_RenyuanSiling
     Inherits System.Windows.Forms.Form
 
-    Private Sub Frm_RenyuanSiling_Load(sender As Object, e As EventArgs)
+    Private Sub Frm_RenyuanSiling_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The stored mode is 1 to 3 and maps to combo index 0 to 2. Any other stored value leaves
         ' the selection untouched, so nothing is loaded or shown.
         If Setting_RenYuanfenyeMode = 1 Then
@@ -25,12 +25,12 @@ Partial Public Class Frm_RenyuanSiling
         GC.Collect()
     End Sub
 
-    Private Sub Form_Activated(sender As Object, e As EventArgs)
+    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
         ' The main window's status bar names this window while it is active.
         Main_Window.Label_Status.Text = "人元司令分野模式选择和设置窗口。"
     End Sub
 
-    Private Sub Frm_RenyuanSiling_Closing(sender As Object, e As FormClosingEventArgs)
+    Private Sub Frm_RenyuanSiling_Closing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' Hand focus back to the main window so it is active again once this window closes.
         Main_Window.Focus()
 

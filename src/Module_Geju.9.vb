@@ -517,18 +517,118 @@ yinjieyangsheng_:
     End Sub
 
     Private Sub WuzhuanwangGe()
+        '=========================================五种专旺格：曲直、炎上、稼穑、从革、润下
+        '日干五行当令（月支在本方），地支成本方（三会）或本局（三合），稼穑为辰戌丑未见三支以上
+        Dim gjName, fang, ju As String
+        Select Case GejuPaipan_DayTG
+            Case "甲", "乙"
+                gjName = "曲直仁寿格" : fang = "寅卯辰" : ju = "亥卯未"
+            Case "丙", "丁"
+                gjName = "炎上格" : fang = "巳午未" : ju = "寅午戌"
+            Case "戊", "己"
+                gjName = "稼穑格" : fang = "辰戌丑未" : ju = "辰戌丑未"
+            Case "庚", "辛"
+                gjName = "从革格" : fang = "申酉戌" : ju = "巳酉丑"
+            Case "壬", "癸"
+                gjName = "润下格" : fang = "亥子丑" : ju = "申子辰"
+            Case Else
+                Exit Sub
+        End Select
+        If InStr(fang, GejuPaipan_MonthDZ) = 0 Then Exit Sub
+        Dim nFang As Integer = 0, nJu As Integer = 0
+        For Each c As Char In fang
+            If InStr(All_DZ, c) > 0 Then nFang += 1
+        Next
+        For Each c As Char In ju
+            If InStr(All_DZ, c) > 0 Then nJu += 1
+        Next
+        If nFang < 3 And nJu < 3 Then Exit Sub
+
+        tempGJname = gjName
+        '专旺忌官杀
+        If InStr(All_TGss, "正官") > 0 Then NotGJreson &= "天干上有正官 "
+        If InStr(All_TGss, "七杀") > 0 Then NotGJreson &= "天干上有七杀 "
+        For i As Integer = 0 To 3
+            If InStr(fang & ju, GJ_DZ(i)) = 0 And (GJ_Shishen_DZ_Canggan(i, 0) = "正官" Or GJ_Shishen_DZ_Canggan(i, 0) = "七杀") Then
+                NotGJreson &= "地支" & GJ_DZ(i) & "本气为官杀 "
+            End If
+        Next
+        NotGJreson &= PDtouganshishen()
+        GjPanduanshuchu()
     End Sub
 
     Private Sub WuxingcaiguanzhuanwangGe()
+        '=========================================财官专旺：月令为财官，地支成财官之方或局，日主有根能任财官
+        Dim fangju() As String = {"申子辰", "亥子丑", "亥卯未", "寅卯辰", "寅午戌", "巳午未", "巳酉丑", "申酉戌"}
+        Dim fangjuTG() As String = {"壬", "壬", "甲", "甲", "丙", "丙", "庚", "庚"}
+        Dim shishenJu As String = ""
+        For i As Integer = 0 To 7
+            If InStr(fangju(i), GejuPaipan_MonthDZ) > 0 And InStr(All_DZ, fangju(i).Substring(0, 1)) > 0 And InStr(All_DZ, fangju(i).Substring(1, 1)) > 0 And InStr(All_DZ, fangju(i).Substring(2, 1)) > 0 Then
+                shishenJu = TGshishen(GejuPaipan_DayTG, fangjuTG(i))
+                If InStr("正财偏财正官七杀", shishenJu) > 0 Then Exit For
+                shishenJu = ""
+            End If
+        Next
+        If shishenJu = "" Then Exit Sub
+
+        tempGJname = "财官专旺格"
+        '日主须在地支有长生、临官或帝旺之根
+        Dim genStr As String = ""
+        For i As Integer = 0 To 3
+            genStr &= ZhangSheng(GejuPaipan_DayTG, GJ_DZ(i))
+        Next
+        If InStr(genStr, "长生") = 0 And InStr(genStr, "临官") = 0 And InStr(genStr, "帝旺") = 0 Then
+            NotGJreson &= "日主无根，身弱难任财官 "
+        End If
+        If InStr(shishenJu, "财") > 0 And (InStr(All_TGss, "比肩") > 0 Or InStr(All_TGss, "劫财") > 0) Then
+            NotGJreson &= "天干比劫争财 "
+        End If
+        NotGJreson &= PDtouganshishen()
+        GjPanduanshuchu()
     End Sub
 
     Private Sub TujurunxiaGe()
+        '=========================================土局润下：戊己日主，地支申子辰或亥子丑水势全
+        If GejuPaipan_DayTG <> "戊" And GejuPaipan_DayTG <> "己" Then Exit Sub
+        If Not ((InStr(All_DZ, "申") > 0 And InStr(All_DZ, "子") > 0 And InStr(All_DZ, "辰") > 0) Or (InStr(All_DZ, "亥") > 0 And InStr(All_DZ, "子") > 0 And InStr(All_DZ, "丑") > 0)) Then Exit Sub
+
+        tempGJname = "土局润下格"
+        If InStr(All_TGss, "正官") > 0 Then NotGJreson &= "天干上有正官 "
+        If InStr(All_TGss, "七杀") > 0 Then NotGJreson &= "天干上有七杀 "
+        If InStr(All_TGss, "比肩") > 0 Or InStr(All_TGss, "劫财") > 0 Then NotGJreson &= "天干比劫争财 "
+        If InStr(All_DZ, "午") > 0 Or InStr(All_DZ, "未") > 0 Or InStr(All_DZ, "戌") > 0 Then NotGJreson &= "地支有燥土火地阻水 "
+        NotGJreson &= Module_Geju_Chonghe.PDxingchongpohai(GejuPaipan_DayDZ, "日支")
+        NotGJreson &= PDtouganshishen()
+        GjPanduanshuchu()
     End Sub
 
     Private Sub RiluguishiGe()
+        '=========================================日禄归时：时支为日干临官之地
+        If ZhangSheng(GejuPaipan_DayTG, GejuPaipan_TimeDZ) <> "临官" Then Exit Sub
+
+        tempGJname = "日禄归时格"
+        '归禄忌官星
+        If InStr(All_TGss, "正官") > 0 Then NotGJreson &= "天干上有正官 "
+        If InStr(All_TGss, "七杀") > 0 Then NotGJreson &= "天干上有七杀 "
+        Dim MonthLing As String = GJ_Shishen_DZ_Canggan(1, 0) & GJ_Shishen_DZ_Canggan(1, 1)
+        If InStr(MonthLing, "正官") > 0 Or InStr(MonthLing, "七杀") > 0 Then NotGJreson &= "月令本气藏官杀 "
+        NotGJreson &= Module_Geju_Chonghe.PDXiongkong(GejuPaipan_TimeDZ, "时禄")
+        NotGJreson &= Module_Geju_Chonghe.PDxingchongpohai(GejuPaipan_TimeDZ, "时禄")
+        NotGJreson &= PDtouganshishen()
+        GjPanduanshuchu()
     End Sub
 
     Private Sub RiluguishiGe_Qingyundelu()
+        '=========================================日禄归时没官星，号曰青云得路
+        If ZhangSheng(GejuPaipan_DayTG, GejuPaipan_TimeDZ) <> "临官" Then Exit Sub
+        '四柱天干及地支藏干都不见官杀
+        If InStr(Geju_AllShishen, "正官") > 0 Or InStr(Geju_AllShishen, "七杀") > 0 Then Exit Sub
+
+        tempGJname = "日禄归时格·青云得路"
+        NotGJreson &= Module_Geju_Chonghe.PDXiongkong(GejuPaipan_TimeDZ, "时禄")
+        NotGJreson &= Module_Geju_Chonghe.PDxingchongpohai(GejuPaipan_TimeDZ, "时禄")
+        NotGJreson &= PDtouganshishen()
+        GjPanduanshuchu()
     End Sub
 
 End Module
