@@ -141,8 +141,8 @@ CloseConn:
                 DBOleCmd = Nothing  '释放SQL运行控件
                 WriteConn = Nothing 'Dispose数据库
 
-                '写入完毕，转到DIY方案
-                ComboBox_SelectRenyuan.SelectedIndex = 2
+                '写入完毕，转到DIY方案（下拉框已在"修改"时无事件地选到DIY方案，此时须直接调入）
+                If ComboBox_SelectRenyuan.SelectedIndex = 2 Then Select_Renyuan() Else ComboBox_SelectRenyuan.SelectedIndex = 2
             Catch ex As Exception
                 MessageBox.Show("写入数据失败，请检查数据库是否有损坏！")
             End Try

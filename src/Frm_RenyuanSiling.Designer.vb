@@ -324,8 +324,7 @@ Partial Class Frm_RenyuanSiling
         '
         'Frm_RenyuanSiling
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 15.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(744, 444)
         Me.ContextMenuStrip = Me.ContextMenuStrip_RYSL
         Me.Controls.Add(Me.RichTextBox_RYSLFY)

@@ -1,0 +1,166 @@
+Imports System.IO
+Imports System.Reflection
+
+Namespace telneria.Tests
+''' <summary>
+''' Jobs 15 to 23, 28 and 30: the analysis windows reached from the main plate's menu and the main
+''' window, and the settings window, on the running program.
+''' </summary>
+Public Class AnalysisTests
+    ''' <summary>Casts a pillars chart through the pillars input form, as its confirm key does.</summary>
+    Private Shared Sub CastPillars(sizhu As String)
+        SubMain.ChungzPaipan_inputForm.Refresh_ChunGZ("测试", "男", sizhu)
+        SubMain.ChungzPaipan_inputForm.ChunGZPaipan_ConfirmKeyDwon()
+        SubMain.ChungzPaipan_inputForm.Hide()
+    End Sub
+
+    ''' <summary>Raises a protected On* event method of a control (mouse clicks the program handles).</summary>
+    Private Shared Sub Raise(target As Object, method As String, args As EventArgs)
+        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
+    End Sub
+
+    Private Shared Function PatternLabels(panel As Panel) As List(Of Label)
+        Return panel.Controls.OfType(Of Panel)().SelectMany(Function(p) p.Controls.OfType(Of Label)()).ToList()
+    End Function
+
+    ''' <summary>The labels of the checked patterns: 入格 list when fits is True, else 疑似入格.</summary>
+    Private Shared Function Patterns(fits As Boolean) As String
+        Return String.Join("|", PatternLabels(If(fits, SubMain.Form_Geju.Panel_Ruge, SubMain.Form_Geju.Panel_yisiRuge)).Select(Function(l) l.Text))
+    End Function
+
+    ''' <summary>
+    ''' Jobs 18 and 19, and the rule 日禄归时 / 青云得路: an hour branch at the day stem's 临官 with no
+    ''' officer anywhere fits both; an officer on a stem leaves only a suspected 日禄归时格.
+    ''' </summary>
+    <Fact>
+    Public Sub Patterns_HourLuWithAndWithoutOfficer_AndDetail()
+        OnUI(Sub()
+                 SubMain.Plate_Main_Frm.ToolStripMenuItem_Geju.PerformClick()
+                 Assert.True(SubMain.Form_Geju.Visible)
+                 CastPillars("丁未癸卯甲子丙寅")
+                 SubMain.Form_Geju.Button_SearchGeju.PerformClick()
+                 Assert.Contains("疑似入：日禄归时格·青云得路" & vbCrLf & "西风独醉判断：入格", Patterns(True))
+                 Assert.Contains("疑似入：日禄归时格" & vbCrLf & "西风独醉判断：入格", Patterns(True))
+
+                 CastPillars("丙午辛卯甲子丙寅")
+                 SubMain.Form_Geju.Button_SearchGeju.PerformClick()
+                 Assert.DoesNotContain("青云得路", Patterns(True) & Patterns(False))
+                 Assert.DoesNotContain("日禄归时格", Patterns(True))
+                 Assert.Contains("疑似入：日禄归时格" & vbCrLf & "西风独醉判断：不入格，原因是：天干上有正官 ", Patterns(False))
+
+                 ' 专旺: 丙日午月，寅午戌全 = 炎上格; a 壬 (七杀) on a stem breaks it.
+                 CastPillars("丙寅甲午丙戌甲午")
+                 SubMain.Form_Geju.Button_SearchGeju.PerformClick()
+                 Assert.Contains("疑似入：炎上格" & vbCrLf & "西风独醉判断：入格", Patterns(True))
+                 CastPillars("壬寅丙午丙戌甲午")
+                 SubMain.Form_Geju.Button_SearchGeju.PerformClick()
+                 Assert.Contains("疑似入：炎上格" & vbCrLf & "西风独醉判断：不入格，原因是：天干上有七杀 ", Patterns(False))
+
+                 ' Job 19: a click on a pattern opens its detail.
+                 Dim label As Label = PatternLabels(SubMain.Form_Geju.Panel_yisiRuge).First(Function(l) l.Text.StartsWith("疑似入：炎上格"))
+                 Raise(label, "OnClick", EventArgs.Empty)
+                 Assert.True(SubMain.Form_Geju_Detail.Visible)
+                 Assert.Equal("炎上格", SubMain.Form_Geju_Detail.Label_GejuName.Text)
+                 Assert.Contains("（《三命通会》原文摘录）", SubMain.Form_Geju_Detail.RichTextBox_Sanming.Text)
+                 SubMain.Form_Geju_Detail.Hide()
+                 SubMain.Form_Geju.Hide()
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Jobs 21 and 22: the float window's button opens the 人元司令 window; 修改 fills the custom table
+    ''' from FenyeMode_DIY, 保存 writes the edited table and switches to the custom mode; the menu
+    ''' item hides and shows the float window.
+    ''' </summary>
+    <Fact>
+    Public Sub RenyuanSiling_CustomTableEditedSavedAndUsed()
+        OnUI(Sub()
+                 SubMain.Form_Renyuansiling_FloatWin.Show()
+                 SubMain.Form_Renyuansiling_FloatWin.Button_RYSLsetting.PerformClick()
+                 Dim frm As Frm_RenyuanSiling = SubMain.Form_RenyuanSiling
+                 Assert.True(frm.Visible)
+                 frm.Button_Modify.PerformClick()
+                 Assert.True(frm.Panel_ModifyFenye.Visible)
+                 Assert.Equal("2", frm.ComboBox_Fenyeshu_1.Text)
+                 Assert.Equal("壬水", frm.ComboBox_Fenye1_WX1.Text)
+                 Assert.False(frm.ComboBox_Fenye1_WX3.Visible)
+                 Assert.True(frm.ComboBox_Fenye2_WX3.Visible)
+                 frm.ComboBox_Fenye1_TS1.Text = "8"
+                 frm.Button_Save.PerformClick()
+                 Assert.Equal(3, Setting_RenYuanfenyeMode)
+                 Assert.Equal(8, RenyuanFenye_YuefenFenyeTS(1, 1))
+                 Assert.Contains("建子，壬水用事8日，癸水用事23日，", frm.RichTextBox_RYSLFY.Text)
+                 frm.Button_Modify.PerformClick()
+                 frm.ComboBox_Fenye1_TS1.Text = "7"
+                 frm.Button_Save.PerformClick()
+                 frm.ComboBox_SelectRenyuan.SelectedIndex = 0
+                 Assert.Equal(1, Setting_RenYuanfenyeMode)
+                 frm.Close()
+
+                 Dim item As ToolStripMenuItem = SubMain.Plate_Main_Frm.ToolStripMenuItem_RYSLFY
+                 item.PerformClick()
+                 Dim shownFirst As Boolean = SubMain.Form_Renyuansiling_FloatWin.Visible
+                 item.PerformClick()
+                 Assert.NotEqual(shownFirst, SubMain.Form_Renyuansiling_FloatWin.Visible)
+                 Assert.Equal(SubMain.Form_Renyuansiling_FloatWin.Visible, Setting_ShowRenyuanSilingfenye)
+                 If Not SubMain.Form_Renyuansiling_FloatWin.Visible Then item.PerformClick()
+             End Sub)
+    End Sub
+
+    ''' <summary>Jobs 23 and 30: the main window's buttons open the 干支合冲 and business windows.</summary>
+    <Fact>
+    Public Sub MainWindow_OpensHechongAndBusiness()
+        OnUI(Sub()
+                 SubMain.Main_Window.Button_Hechong.PerformClick()
+                 Assert.True(SubMain.Frm_GanZhiHechong.Visible)
+                 SubMain.Frm_GanZhiHechong.Close()
+                 CastPillars("甲子丙寅己巳甲子")
+                 SubMain.Main_Window.Button_Hechong.PerformClick()
+                 Assert.True(SubMain.Frm_GanZhiHechong.Visible)
+                 Assert.Contains("甲己中正合土", SubMain.Frm_GanZhiHechong.Panel_SZTG.Controls.OfType(Of Label)().Select(Function(l) l.Text))
+                 SubMain.Frm_GanZhiHechong.Hide()
+                 SubMain.Main_Window.Button_Business.PerformClick()
+                 Assert.True(SubMain.Business_Frm.Visible)
+                 SubMain.Business_Frm.Close()
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Job 28: options are written to Xfbz.exe.config and read back at the next start; backup,
+    ''' restore and reset copy SaveData.mdb.
+    ''' </summary>
+    <Fact>
+    Public Sub Settings_SavedAndReadAtStart_DataBackupRestoreReset()
+        OnUI(Sub()
+                 SubMain.Plate_Main_Frm.ToolStripMenuItem_Setting.PerformClick()
+                 Dim frm As Frm_Setting = SubMain.Form_Setting
+                 Assert.True(frm.Visible)
+                 Raise(frm.Button_selLady, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+                 Raise(frm.Button_SelBeijingtime, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+                 Setting_Sex = "男" : Setting_TrueTime = True
+                 ReadSettingForAPPstart()
+                 Assert.Equal("女", Setting_Sex)
+                 Assert.False(Setting_TrueTime)
+                 Raise(frm.Button_selMan, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+                 Raise(frm.Button_SelTruesolartime, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+
+                 Dim live As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "SaveData.mdb")
+                 Dim backup As String = Path.Combine(Path.GetTempPath(), "i6-backup.mdb")
+                 File.Delete(backup)
+                 frm.SaveFileDialog_MDB.FileName = backup
+                 Raise(frm.SaveFileDialog_MDB, "OnFileOk", New ComponentModel.CancelEventArgs())
+                 Assert.Equal(File.ReadAllBytes(live), File.ReadAllBytes(backup))
+                 frm.OpenFileDialog_Restore.FileName = backup
+                 Raise(frm.OpenFileDialog_Restore, "OnFileOk", New ComponentModel.CancelEventArgs())
+                 frm.Button_Reset.PerformClick()
+                 Assert.Equal(File.ReadAllBytes(Path.Combine(Application.StartupPath, "Appdata", "SaveData.mdb")), File.ReadAllBytes(live))
+                 frm.Close()
+             End Sub)
+        SyncLock TestProgram.Messages
+            Assert.Contains("数据文件备份完成！", TestProgram.Messages)
+            Assert.Contains("导入数据文件成功！", TestProgram.Messages)
+            Assert.Contains("数据文件重置完成。", TestProgram.Messages)
+        End SyncLock
+    End Sub
+End Class
+End Namespace
