@@ -522,7 +522,7 @@ yinjieyangsheng_:
         Dim gjName, fang, ju As String
         Select Case GejuPaipan_DayTG
             Case "甲", "乙"
-                gjName = "曲直仁寿格" : fang = "寅卯辰" : ju = "亥卯未"
+                gjName = "曲直格" : fang = "寅卯辰" : ju = "亥卯未"
             Case "丙", "丁"
                 gjName = "炎上格" : fang = "巳午未" : ju = "寅午戌"
             Case "戊", "己"
@@ -624,7 +624,7 @@ yinjieyangsheng_:
         '四柱天干及地支藏干都不见官杀
         If InStr(Geju_AllShishen, "正官") > 0 Or InStr(Geju_AllShishen, "七杀") > 0 Then Exit Sub
 
-        tempGJname = "日禄归时格·青云得路"
+        tempGJname = "青云得路格"
         NotGJreson &= Module_Geju_Chonghe.PDXiongkong(GejuPaipan_TimeDZ, "时禄")
         NotGJreson &= Module_Geju_Chonghe.PDxingchongpohai(GejuPaipan_TimeDZ, "时禄")
         NotGJreson &= PDtouganshishen()

@@ -39,7 +39,7 @@ Public Class AnalysisTests
                  Assert.True(SubMain.Form_Geju.Visible)
                  CastPillars("丁未癸卯甲子丙寅")
                  SubMain.Form_Geju.Button_SearchGeju.PerformClick()
-                 Assert.Contains("疑似入：日禄归时格·青云得路" & vbCrLf & "西风独醉判断：入格", Patterns(True))
+                 Assert.Contains("疑似入：青云得路格" & vbCrLf & "西风独醉判断：入格", Patterns(True))
                  Assert.Contains("疑似入：日禄归时格" & vbCrLf & "西风独醉判断：入格", Patterns(True))
 
                  CastPillars("丙午辛卯甲子丙寅")
@@ -61,7 +61,8 @@ Public Class AnalysisTests
                  Raise(label, "OnClick", EventArgs.Empty)
                  Assert.True(SubMain.Form_Geju_Detail.Visible)
                  Assert.Equal("炎上格", SubMain.Form_Geju_Detail.Label_GejuName.Text)
-                 Assert.Contains("（《三命通会》原文摘录）", SubMain.Form_Geju_Detail.RichTextBox_Sanming.Text)
+                 Assert.Contains("丙丁日主", SubMain.Form_Geju_Detail.RichTextBox_Lorlavia.Text)
+                 Assert.Equal("√", SubMain.Form_Geju_Detail.Label_Dagui.Text)
                  SubMain.Form_Geju_Detail.Hide()
                  SubMain.Form_Geju.Hide()
              End Sub)
@@ -137,10 +138,19 @@ Public Class AnalysisTests
                  Assert.True(frm.Visible)
                  Raise(frm.Button_selLady, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
                  Raise(frm.Button_SelBeijingtime, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
-                 Setting_Sex = "男" : Setting_TrueTime = True
+                 frm.setting_ComboBox_Provinces.SelectedItem = "北京市"
+                 Assert.Equal("东城区", frm.setting_ComboBox_Countrys.Text)
+                 Setting_Sex = "男" : Setting_TrueTime = True : Setting_Province = "" : Setting_Country = "" : Setting_CountryLongitude = 0
                  ReadSettingForAPPstart()
                  Assert.Equal("女", Setting_Sex)
                  Assert.False(Setting_TrueTime)
+                 Assert.Equal("北京市", Setting_Province)
+                 Assert.Equal("东城区", Setting_Country)
+                 Assert.Equal(116.42, Setting_CountryLongitude)
+                 frm.setting_ComboBox_Provinces.SelectedItem = "广东省"
+                 frm.setting_ComboBox_Citys.SelectedItem = "深圳市"
+                 frm.setting_ComboBox_Countrys.SelectedItem = "南山区"
+                 Assert.Equal(113.92, Setting_CountryLongitude)
                  Raise(frm.Button_selMan, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
                  Raise(frm.Button_SelTruesolartime, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
 
@@ -161,6 +171,79 @@ Public Class AnalysisTests
             Assert.Contains("导入数据文件成功！", TestProgram.Messages)
             Assert.Contains("数据文件重置完成。", TestProgram.Messages)
         End SyncLock
+    End Sub
+    ''' <summary>
+    ''' Job 15 and the star lookups: year 甲 finds 天乙贵人 on the 丑 day branch and 驿马/禄神 on the
+    ''' 寅 branches, day 己 finds 天乙贵人 on the 子 year branch, and no star lands where its branch is
+    ''' absent; a click on a star shows its detail.
+    ''' </summary>
+    <Fact>
+    Public Sub Stars_LookupsPerPillar_AndDetailOnClick()
+        OnUI(Sub()
+                 SubMain.Plate_Main_Frm.ToolStripMenuItem_Stars.PerformClick()
+                 Dim f As StarsWindow = SubMain.Form_StarsList
+                 Assert.True(f.Visible)
+                 f.Stars_Paipan("甲子丙寅己丑丙寅", "丁", "卯", "庚", "午")
+                 Assert.Contains("天乙贵人", f.YgzD.Text)
+                 Assert.DoesNotContain("驿马", f.YgzD.Text)
+                 Assert.Contains("驿马", f.YgzT.Text)
+                 Assert.Contains("禄神", f.YgzM.Text)
+                 Assert.DoesNotContain("天乙贵人", f.YgzT.Text)
+                 Assert.Contains("天乙贵人", f.DgzY.Text)
+                 f.YgzD.SelectionStart = f.YgzD.Text.IndexOf("天乙贵人") + 1
+                 Raise(f.YgzD, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+                 Assert.True(SubMain.Form_StarsDetail.Visible)
+                 Assert.StartsWith("天乙贵人", SubMain.Form_StarsDetail.Text)
+                 Assert.Contains("甲戊庚见丑未", SubMain.Form_StarsDetail.RichTextBox_Stars.Text)
+                 SubMain.Form_StarsDetail.Close()
+                 f.Close()
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Job 20 and its keys: day 己巳, hour 甲子, month 寅 give 六己日甲子时断 (with the 己巳 detail),
+    ''' 寅月戊己日断, 己巳日断 and 日干土生寅月断.
+    ''' </summary>
+    <Fact>
+    Public Sub Jianduan_KeysFromTheChart()
+        OnUI(Sub()
+                 CastPillars("甲子丙寅己巳甲子")
+                 SubMain.Plate_Main_Frm.ToolStripMenuItem_Jianduan.PerformClick()
+                 With SubMain.Form_Panduan
+                     Assert.True(.Visible)
+                     .Button_Panduan.PerformClick()
+                     Assert.Equal("六己日甲子时断", .Label_ShizhuTitle.Text)
+                     Assert.Contains("己巳日甲子时详论：" & vbLf & "己巳", .RichTextBox_Shizhucontent.Text)
+                     Assert.Equal("寅月戊己日断", .Label_YuezhiTitle.Text)
+                     Assert.Equal("己巳日断", .Label_RizhuTitle.Text)
+                     Assert.Equal("日干土生寅月断", .Label_RGWXtitle.Text)
+                     Assert.NotEqual("", .RichTextBox_RizhuContent.Text.Split({vbCrLf}, StringSplitOptions.None)(0))
+                     .Close()
+                 End With
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Jobs 16, 17 and 21 on a birthday chart (1990-05-17 13:30, 男): the flow-years and 小运 plates
+    ''' open from the menu with their pictures, and the float window names the 人元司令 of the day
+    ''' (巳月 day 11 in the 三命通会 table: 庚金).
+    ''' </summary>
+    <Fact>
+    Public Sub BirthdayChart_FlowYearsXiaoyunAndRenyuan()
+        OnUI(Sub()
+                 Dim birth As New Date(1990, 5, 17, 13, 30, 0)
+                 Birthday_PaiPan_All("测试", "男", birth, birth, False, "", {"广东省", "深圳市", "南山区", "113.92"}, False)
+                 SubMain.Plate_Main_Frm.ToolStripMenuItem_FlowYear.PerformClick()
+                 Assert.True(SubMain.Form_FlowYears.Visible)
+                 Assert.NotNull(SubMain.Form_FlowYears.PictureBox_FlowYear.Image)
+                 SubMain.Form_FlowYears.Close()
+                 SubMain.Plate_Main_Frm.ToolStripMenuItem_Xiaoyun.PerformClick()
+                 Assert.True(SubMain.Form_Xiaoyun.Visible)
+                 Assert.Contains("小运", SubMain.Form_Xiaoyun.Text)
+                 SubMain.Form_Xiaoyun.Close()
+                 Assert.Contains("命主出生日期庚金用事", SubMain.Form_Renyuansiling_FloatWin.Label_RYSLshow.Text)
+                 Assert.Contains("来自《三命通会》", SubMain.Form_Renyuansiling_FloatWin.Label_RYSLshow.Text)
+             End Sub)
     End Sub
 End Class
 End Namespace
