@@ -139,7 +139,7 @@ Module Module_History
         History_DayTG(ShuzuSX) & History_DayDZ(ShuzuSX) & History_TimeTG(ShuzuSX) & History_TimeDZ(ShuzuSX)
         If History_ChunSizhuPaipan(ShuzuSX) = False Then
             PersonInfo_Frm.Refresh_BirthdayWin_Auto(Cal_Name, Cal_Sex, Cal_GLbirthday _
-        , 0, 0, 0, 0, 0, Cal_Prov, Cal_IfTureNoon, Cal_IfTureNoon, True, False)
+        , 0, 0, 0, 0, 0, Cal_Prov, Cal_IfTureNoon, Cal_IfCityLongitude, True, False)
             PersonInfo_Frm.Paipan_ConfirmKeyDwon()
         Else
             ChungzPaipan_inputForm.Refresh_ChunGZ(Cal_Name, Cal_Sex, ChunGZ_Sizhu)
