@@ -151,6 +151,7 @@ Public Class Personal_Information_Input_Mainform
     Private Sub Button_Division_Click(sender As Object, e As EventArgs) Handles Button_Division.Click
         Form_Division_Quickly.Show()
         Form_Division_Quickly.Activate()
+        Form_Division_Quickly.BringToFront()
     End Sub
 
     '调入已保存的生日数据（该窗口关闭时释放，需重新创建）
@@ -291,6 +292,13 @@ Public Class Personal_Information_Input_Mainform
         FillingAuto = False
         '择日模式：修改年月日时后立即排盘
         If Setting_ZeriYesNo = True Then Paipan_ConfirmKeyDwon()
+    End Sub
+
+    '下拉框中键入日期后按回车确认，同选定一项
+    Private Sub ComboBox_Date_KeyDown(sender As Object, e As KeyEventArgs) Handles ComboBox_GLYear.KeyDown, ComboBox_GLMonth.KeyDown,
+            ComboBox_GLDay.KeyDown, ComboBox_GLHour.KeyDown, ComboBox_GLMinute.KeyDown, ComboBox_NLYear.KeyDown, ComboBox_NLMonth.KeyDown,
+            ComboBox_NLDay.KeyDown, ComboBox_NLHour.KeyDown, ComboBox_NLMinute.KeyDown
+        If e.KeyCode = Keys.Enter Then ComboBox_Date_SelectedIndexChanged(sender, e)
     End Sub
 
     '在某组日期下拉框中输入时，即选用该历法

@@ -12,6 +12,7 @@ Public Class BirthdayTests
     '按生日窗口自身的方法填写，再点“确认日期并排盘”
     Private Shared Sub Cast(name As String, sex As String, gl As Date, division() As String, trueSolar As Boolean, byLongitude As Boolean)
         SubMain.PersonInfo_Frm.Refresh_BirthdayWin_Auto(name, sex, gl, 0, 0, 0, 0, 0, division, trueSolar, byLongitude, True, False)
+        SubMain.PersonInfo_Frm.Show()
         SubMain.PersonInfo_Frm.Button_Confirm.PerformClick()
     End Sub
 
@@ -30,6 +31,12 @@ Public Class BirthdayTests
                  SubMain.PersonInfo_Frm.ComboBox_GLDay.SelectedIndex = 15
                  Setting_ZeriYesNo = False
                  Assert.Equal(#5/16/1990 8:30:00 AM#, Global_BirPaipan_GLBirthday)
+                 '已存数据窗口关闭即释放，再点时重建
+                 SubMain.PersonInfo_Frm.Button_InputData.PerformClick()
+                 SubMain.Input_PersonlaInformation_form.Close()
+                 SubMain.PersonInfo_Frm.Button_InputData.PerformClick()
+                 Assert.True(SubMain.Input_PersonlaInformation_form.Visible)
+                 SubMain.Input_PersonlaInformation_form.Close()
                  SubMain.PersonInfo_Frm.Hide()
              End Sub)
     End Sub
@@ -38,6 +45,7 @@ Public Class BirthdayTests
     Public Sub Job3_QuickInput_FillsTheDateOnly()
         OnUI(Sub()
                  Cast("赵六", "女", #1/2/2000 3:04:00 AM#, Shenzhen(), False, False)
+                 SubMain.Plate_Main_Frm.ToolStripMenuItem_Birthday_Inputquickly.PerformClick()
                  SubMain.Form_Birthday_Quickly.TextBox_EX_NL.Text = "2020/闰4/1 9:15"
                  SubMain.Form_Birthday_Quickly.Button_NL.PerformClick()
                  With SubMain.PersonInfo_Frm
@@ -58,6 +66,7 @@ Public Class BirthdayTests
     Public Sub Job4_PlaceSearch_FillsThePlaceAndItsLongitude()
         OnUI(Sub()
                  SubMain.PersonInfo_Frm.Refresh_BirthdayWin_Auto("Quickly输入Au12bbCD_Division", "", Now, 0, 0, 0, 0, 0, {"", "", "", "1"}, False, False, False, False)
+                 SubMain.PersonInfo_Frm.Show()
                  SubMain.PersonInfo_Frm.Button_Division.PerformClick()
                  SubMain.Form_Division_Quickly.TextBox_Division.Text = "南山"
                  SubMain.Form_Division_Quickly.Button_Search.PerformClick()
@@ -65,6 +74,7 @@ Public Class BirthdayTests
                  Assert.Equal({"广东省", "深圳市", "南山区", "113.92"}, {SubMain.PersonInfo_Frm.ComboBox_Province.Text,
                      SubMain.PersonInfo_Frm.ComboBox_City.Text, SubMain.PersonInfo_Frm.ComboBox_County.Text, SubMain.PersonInfo_Frm.TextBox_Longitude.Text})
                  SubMain.Form_Division_Quickly.Hide()
+                 SubMain.PersonInfo_Frm.Hide()
              End Sub)
     End Sub
 
@@ -137,6 +147,7 @@ Public Class BirthdayTests
         OnUI(Sub()
                  '农历闰月生日排盘得出公历
                  SubMain.PersonInfo_Frm.Refresh_BirthdayWin_Auto("丙", "男", Now, 2023, 2, 10, 14, 30, Shenzhen(), False, False, False, True)
+                 SubMain.PersonInfo_Frm.Show()
                  SubMain.PersonInfo_Frm.Button_Confirm.PerformClick()
                  Assert.Equal(#3/31/2023 2:30:00 PM#, Global_BirPaipan_GLBirthday)
                  Assert.Contains("闰二月初十", Global_BirPaipan_NLBir_String)
