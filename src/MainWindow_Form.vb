@@ -30,7 +30,6 @@ Public Class MainWindow_Form
         If ChungzPaipan_inputForm.Visible Then ChungzPaipan_inputForm.Hide()
         PersonInfo_Frm.Show()
         PersonInfo_Frm.Activate()
-        PersonInfo_Frm.BringToFront()
     End Sub
 
     Private Sub Button_History_Click(sender As Object, e As EventArgs) Handles Button_History.Click
