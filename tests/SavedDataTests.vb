@@ -1,6 +1,7 @@
 Namespace telneria.Tests
 ''' <summary>
-''' Jobs 7 to 10: saving, listing, loading and deleting birthday and pillars data in SaveData.mdb,
+''' Jobs 7 to 10: saving, listing, searching, loading and deleting birthday and pillars data in
+''' SaveData.mdb (and the start from the newest saved row),
 ''' through the program's forms over the OleDb stand-in.
 ''' </summary>
 Public Class SavedDataTests
@@ -43,6 +44,47 @@ Public Class SavedDataTests
                  Assert.Equal(-1, GridHas(SubMain.ChungzPaipan_Input_GZ.DataGridView_Savedata, 1, "存干支"))
                  SubMain.ChungzPaipan_Input_GZ.Dispose()
                  SubMain.ChungzPaipan_inputForm.Hide()
+             End Sub)
+    End Sub
+    <Fact>
+    Public Sub BirthdayData_SavedSearchedLoadedAndDeleted()
+        OnUI(Sub()
+                 SubMain.PersonInfo_Frm.Refresh_BirthdayWin_Auto("存生日", "女", #3/8/1985 14:20:00#, 0, 0, 0, 0, 0, {"广东省", "深圳市", "南山区", ""}, True, False, True, False)
+                 SubMain.PersonInfo_Frm.Paipan_ConfirmKeyDwon()
+                 SubMain.Plate_Main_Frm.ToolStripMenuItem_Save.PerformClick()
+                 SubMain.Save_PersonalData_form.Button_Save.PerformClick()
+                 '开机从最后一条保存数据排盘（Select TOP 1）
+                 SubMain.PersonInfo_Frm.Refresh_BirthdayWin_Auto("别人", "男", #1/1/2000#, 0, 0, 0, 0, 0, {"广东省", "深圳市", "南山区", ""}, True, False, True, False)
+                 SubMain.PersonInfo_Frm.Paipan_ConfirmKeyDwon()
+                 InputSavedLastestDate()
+                 Assert.Equal("存生日", Global_BirPaipan_Name)
+                 Assert.Equal(#3/8/1985 14:20:00#, Global_BirPaipan_GLBirthday)
+             End Sub)
+        Dim grid As DataGridView = Nothing
+        OnUI(Sub()
+                 SubMain.PersonInfo_Frm.Refresh_BirthdayWin_Auto("别人", "男", #1/1/2000#, 0, 0, 0, 0, 0, {"广东省", "深圳市", "南山区", ""}, True, False, True, False)
+                 SubMain.PersonInfo_Frm.Paipan_ConfirmKeyDwon()
+                 SubMain.PersonInfo_Frm.Button_InputData.PerformClick()
+                 grid = SubMain.Input_PersonlaInformation_form.DataGridView_Savedata
+                 SubMain.Input_PersonlaInformation_form.TextBox_Search.Text = "存生日"
+                 SubMain.Input_PersonlaInformation_form.Button_FromFirst.PerformClick()
+                 Assert.Equal("存生日", CStr(grid.CurrentRow.Cells(1).Value))
+                 Setting_ZeriYesNo = True
+                 SubMain.Input_PersonlaInformation_form.Button_ConfirmInput.PerformClick()
+                 Setting_ZeriYesNo = False
+                 Assert.Equal("存生日", Global_BirPaipan_Name)
+                 Assert.Equal(#3/8/1985 14:20:00#, Global_BirPaipan_GLBirthday)
+             End Sub)
+        OnUI(Sub()
+                 SubMain.PersonInfo_Frm.Button_InputData.PerformClick()
+                 grid = SubMain.Input_PersonlaInformation_form.DataGridView_Savedata
+                 grid.CurrentCell = grid.Rows(GridHas(grid, 1, "存生日")).Cells(1)
+                 SubMain.Input_PersonlaInformation_form.ToolStripMenuItem_Delete.PerformClick()
+                 SubMain.Input_PersonlaInformation_form.Close()
+                 SubMain.PersonInfo_Frm.Button_InputData.PerformClick()
+                 Assert.Equal(-1, GridHas(SubMain.Input_PersonlaInformation_form.DataGridView_Savedata, 1, "存生日"))
+                 SubMain.Input_PersonlaInformation_form.Close()
+                 SubMain.PersonInfo_Frm.Hide()
              End Sub)
     End Sub
 End Class
