@@ -134,8 +134,9 @@ Public Class word_Xiangpi
                 .Execute("｛旺衰｝", , , , , , , , , "命主" + Global_BirPaipan_DayTG + RiGanWuxing + "生于" + Global_BirPaipan_MonthDZ + "月，", True)
             End With
             ' The first character of Renyuansilingfenye is the stem passed to TGshishen, so it
-            ' must not be empty.
-            Dim RenYuanSiLingFenYe As String = "命主生于" + Global_BirPaipan_MonthDZ + "月，" + Renyuansilingfenye + TGshishen(Global_BirPaipan_DayTG, Renyuansilingfenye.Substring(0, 1)) + "用事。"
+            ' must not be empty. The module's value is named in full: the local of the same name
+            ' (names ignore case) would hide it.
+            Dim RenYuanSiLingFenYe As String = "命主生于" + Global_BirPaipan_MonthDZ + "月，" + Module_RenyuanSilingFenye.Renyuansilingfenye + TGshishen(Global_BirPaipan_DayTG, Module_RenyuanSilingFenye.Renyuansilingfenye.Substring(0, 1)) + "用事。"
             With worddocument.Range.Find '------********人源司令分野********（已判断正确）
                 .Execute("｛人元司令分野｝", , , , , , , , , RenYuanSiLingFenYe, True)
             End With
@@ -254,8 +255,8 @@ Public Class word_Xiangpi
             Next
 
             ' XiaoyunGZ is filled from index 1 so it lines up with DayunFindText, whose index 0 is
-            ' unused.
-            For Cyclenumber = 1 To WanOrYang
+            ' unused. Xiaoyunnian moves up within itself, so the loop runs from the top down.
+            For Cyclenumber = WanOrYang To 1 Step -1
                 XiaoyunGZ(Cyclenumber) = XiaoyunNo(Cyclenumber - 1)
                 Xiaoyunnian(Cyclenumber) = Xiaoyunnian(Cyclenumber - 1)
             Next
@@ -437,7 +438,7 @@ Public Class word_Xiangpi
             System.Windows.Forms.Application.DoEvents()
             '以下，捕捉大运盘-------------
 
-            Plate_Main_Frm.VerticalScroll.Value = Plate_Main_Frm.HorizontalScroll.Maximum '移动滚动条
+            Plate_Main_Frm.VerticalScroll.Value = Plate_Main_Frm.VerticalScroll.Maximum - Plate_Main_Frm.VerticalScroll.LargeChange + 1 '移动滚动条
             Plate_Main_Frm.PerformLayout()
             System.Windows.Forms.Application.DoEvents()
             Sleep(100)

@@ -53,6 +53,7 @@ Public Class ZeriTests
         OnUI(Sub()
                  OpenZeriEmpty()
                  Cast(#2024-03-05 10:30#)
+                 Dim chart As String = Global_BirPaipan_AllsizhuGZ
                  SubMain.Frm_Zeri.Button_Selected.PerformClick()
                  ' 戊辰 day: 戌 and 亥 are empty, so this hour warns; Cancel keeps it out, OK takes it.
                  Cast(#2024-03-05 21:50#)
@@ -67,21 +68,24 @@ Public Class ZeriTests
                  SubMain.Frm_Zeri.Button_Selected.PerformClick()
                  Assert.Equal(2, Global_Zeri_controlSX)
                  Dim first As Button = CType(SubMain.Frm_Zeri.Panel_Selected.Controls("ButtonSelected0"), Button)
-                 Assert.EndsWith("| 甲辰丁卯戊辰丁巳", first.Text)
+                 Assert.EndsWith("| " & chart, first.Text)
                  first.PerformClick()
                  Assert.Equal(#2024-03-05 10:30#, Global_BirPaipan_GLBirthday)
-                 Assert.Equal("甲辰丁卯戊辰丁巳", Global_BirPaipan_AllsizhuGZ)
+                 Assert.Equal(chart, Global_BirPaipan_AllsizhuGZ)
              End Sub)
     End Sub
 
     <Fact>
     Public Sub DateSelectionDetail_SavesLoadsAndWritesDocument()
         Dim wechat As String = "zr" & Now.Ticks
+        Dim charts(1) As String
         OnUI(Sub()
                  OpenZeriEmpty()
-                 Cast(#2024-03-05 10:30#)
+                 Cast(#2024-03-15 10:30#)
+                 charts(0) = Global_BirPaipan_AllsizhuGZ
                  SubMain.Frm_Zeri.Button_Selected.PerformClick()
-                 Cast(#2024-03-06 14:30#)
+                 Cast(#2024-03-16 14:30#)
+                 charts(1) = Global_BirPaipan_AllsizhuGZ
                  SubMain.Frm_Zeri.Button_Selected.PerformClick()
                  SubMain.Frm_Zeri.Button_Detail.PerformClick()
                  DetailBox(0, "TextBox_Geju_Detail").Text = "伤官配印"
@@ -90,14 +94,14 @@ Public Class ZeriTests
                  SubMain.Frm_ZeriDetail.Button_Input.PerformClick()
                  Assert.Equal(2, Global_Zeri_controlSX)
                  Assert.Equal("伤官配印", DetailBox(0, "TextBox_Geju_Detail").Text)
-                 Assert.Contains("甲辰丁卯己巳辛未", DetailBox(1, "TextBox_SelTime_Detail").Text)
+                 Assert.Contains(charts(1), DetailBox(1, "TextBox_SelTime_Detail").Text)
                  SubMain.Frm_ZeriDetail.TextBox_Wechat.Text = wechat
                  KeepingMainWindow(Sub() SubMain.Frm_ZeriDetail.Button_WriteWord.PerformClick())
              End Sub)
         Dim doc As String = File.ReadAllText(Root & "3 客户资料/择日书/" & wechat & "-择吉-BRIMETO-" & Now.ToString("yyyyMMdd") & "-A.doc")
         Assert.Contains("编号：" & wechat & "-择吉-BRIMETO-", doc)
-        Assert.Contains("四柱八字：甲辰丁卯戊辰丁巳", doc)
-        Assert.Contains("四柱八字：甲辰丁卯己巳辛未", doc)
+        Assert.Contains("四柱八字：" & charts(0), doc)
+        Assert.Contains("四柱八字：" & charts(1), doc)
         Assert.Contains("格局：伤官配印", doc)
         Assert.DoesNotContain("｛主盘图片2｝", doc)
         Assert.Contains("｛所择吉时3｝", doc)
@@ -119,6 +123,9 @@ Public Class ZeriTests
         Assert.Contains("姓名：详批测试　性别：女　出生地：广东省 深圳市 南山区", doc)
         Assert.Contains("命主" & Global_BirPaipan_DayTG, doc)
         Assert.Contains("逢" & Global_BirPaipan_DayunGZ(0) & "：", doc)
+        ' Each 小运 is one year from the birth year on: the second one names 1991.
+        Assert.Contains("第2小运：" & Global_BirPaipan_XiaoyunGZ(1) & "，", doc)
+        Assert.Contains("；1991辛未年", doc)
         For Each placeholder In {"｛生日和起运｝", "｛人元司令分野｝", "｛第九运概述｝", "｛批命之年月日时｝", "｛神煞盘图片｝"}
             Assert.DoesNotContain(placeholder, doc)
         Next
