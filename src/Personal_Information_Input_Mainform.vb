@@ -35,11 +35,6 @@ Public Class Personal_Information_Input_Mainform
         Main_Window.Focus()
     End Sub
 
-    '没有窗口管理器时（Xvfb下），Show不会把已建好的窗口提到主窗口之上
-    Private Sub Personal_Information_Input_Mainform_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
-        If Visible Then BeginInvoke(New Action(AddressOf BringToFront))
-    End Sub
-
     Private Sub Form_Activated(sender As Object, e As EventArgs) Handles Me.MouseMove
         Main_Window.Label_Status.Text = "生日排盘输入窗口：选择公历或农历生日、出生地，然后点击" & vbLQ & "确认日期并排盘" & vbRQ & "。"
     End Sub
@@ -156,7 +151,6 @@ Public Class Personal_Information_Input_Mainform
     Private Sub Button_Division_Click(sender As Object, e As EventArgs) Handles Button_Division.Click
         Form_Division_Quickly.Show()
         Form_Division_Quickly.Activate()
-        Form_Division_Quickly.BringToFront()
     End Sub
 
     '调入已保存的生日数据（该窗口关闭时释放，需重新创建）
