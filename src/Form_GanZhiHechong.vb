@@ -1,7 +1,8 @@
 Namespace telneria
 ''' <summary>
-''' Window that lists heavenly-stem combinations as labels. Each label is added beside the last one
-''' in its panel.
+''' Window that lists the stem combinations and the branch relations of the pillars, and of the
+''' selected luck and flow year with them, as labels. Each label is added beside the last one in its
+''' panel.
 ''' </summary>
 Public Class Form_GanZhiHechong
     ''' <summary>
@@ -41,6 +42,12 @@ Public Class Form_GanZhiHechong
         Dim hefa As String
         ' Restarting at zero makes the first label of each run named Label0.
         controlSX = 0
+        '清除上次计算添加的标签，保留各面板的标题
+        For Each toPanel As Panel In {Panel_SZTG, Panel2, Panel3, Panel4}
+            For Each lab As Label In toPanel.Controls.OfType(Of Label)().Where(Function(l) Not l.Name.StartsWith("Label_Title")).ToList()
+                lab.Dispose()
+            Next
+        Next
         '天干计算
         For ii = 0 To 2
             ' Only indices 0 to 3 are paired, which gives the six unordered pairs of the four
@@ -55,7 +62,58 @@ Public Class Form_GanZhiHechong
 
             Next
         Next
+        '地支计算：四柱地支两两之间，及三合、三会
+        For ii = 0 To 2
+            For jj = ii + 1 To 3
+                AddControl_DZ(allSizhuDZ(ii), allSizhuDZ(jj), ii & "|" & jj, Panel3)
+            Next
+        Next
+        If Not Split_Determine_DZ_sanhe(allSizhuDZ(0), allSizhuDZ(1), allSizhuDZ(2), allSizhuDZ(3)) Is Nothing Then
+            AddControl(DZ_Sanzhi(String.Concat(allSizhuDZ), "申子辰亥卯未寅午戌巳酉丑") & "三合", "0|1|2|3", Panel3)
+        End If
+        If Not Split_Determine_DZ_sanhui(allSizhuDZ(0), allSizhuDZ(1), allSizhuDZ(2), allSizhuDZ(3)) Is Nothing Then
+            AddControl(DZ_Sanzhi(String.Concat(allSizhuDZ), "亥子丑寅卯辰巳午未申酉戌") & "三会", "0|1|2|3", Panel3)
+        End If
+        '流运引入：所选运（4）和流年（5）的天干、地支与四柱逐一计算
+        For ii = 4 To 5
+            For jj = 0 To 3
+                hefa = Split_Determine_TG_Wuhe(allSizhuTG(ii), allSizhuTG(jj))
+                If hefa <> "" Then
+                    AddControl(hefa, ii & "|" & jj, Panel2)
+                End If
+                AddControl_DZ(allSizhuDZ(ii), allSizhuDZ(jj), ii & "|" & jj, Panel4)
+            Next
+        Next
     End Sub
+    '-----------------两个地支的合、冲、害、破、刑、半合、半会，各添加一个标签，如“寅亥合”
+    Private Sub AddControl_DZ(ByVal DZ1 As String, ByVal DZ2 As String, ByVal ControlTag As String, ByVal toPanel As Panel)
+        Const Shunxu As String = "子丑寅卯辰巳午未申酉戌亥"
+        If Split_Determine_DZ_liuhe(DZ1) = DZ2 Then AddControl(DZ_Lianjie(DZ1, DZ2, Shunxu) & "合", ControlTag, toPanel)
+        If Split_Determine_DZ_liuchong(DZ1) = DZ2 Then AddControl(DZ_Lianjie(DZ1, DZ2, Shunxu) & "冲", ControlTag, toPanel)
+        If Split_Determine_DZ_liuhai(DZ1) = DZ2 Then AddControl(DZ_Lianjie(DZ1, DZ2, Shunxu) & "害", ControlTag, toPanel)
+        If Split_Determine_DZ_liupo(DZ1) = DZ2 Then AddControl(DZ_Lianjie(DZ1, DZ2, Shunxu) & "破", ControlTag, toPanel)
+        If Split_Determine_DZ_xiangxing(DZ1) = DZ2 Or Split_Determine_DZ_xiangxing(DZ2) = DZ1 Then
+            AddControl(DZ_Lianjie(DZ1, DZ2, Shunxu) & "刑", ControlTag, toPanel)
+        End If
+        If Split_Determine_DZ_banhe(DZ1) = DZ2 Or Split_Determine_DZ_banhe(DZ2) = DZ1 Then
+            AddControl(DZ_Lianjie(DZ1, DZ2, "申子辰亥卯未寅午戌巳酉丑") & "半合", ControlTag, toPanel)
+        End If
+        If Split_Determine_DZ_banhui(DZ1) = DZ2 Or Split_Determine_DZ_banhui(DZ2) = DZ1 Then
+            AddControl(DZ_Lianjie(DZ1, DZ2, "亥子丑寅卯辰巳午未申酉戌") & "半会", ControlTag, toPanel)
+        End If
+    End Sub
+    '两个地支按Shunxu中的先后连成名称，如 亥、寅 → 寅亥
+    Private Function DZ_Lianjie(ByVal DZ1 As String, ByVal DZ2 As String, ByVal Shunxu As String) As String
+        If InStr(Shunxu, DZ1) > InStr(Shunxu, DZ2) Then Return DZ2 & DZ1
+        Return DZ1 & DZ2
+    End Function
+    '四柱地支中齐全的那一组三合局或三会方（Shunxu每三个地支为一组）
+    Private Function DZ_Sanzhi(ByVal allDZ As String, ByVal Shunxu As String) As String
+        For i = 0 To 9 Step 3
+            If Shunxu.Substring(i, 3).All(Function(c) allDZ.Contains(c)) Then Return Shunxu.Substring(i, 3)
+        Next
+        Return ""
+    End Function
     '-----------------------------添加控件-----------
     Private Sub AddControl(ByVal ControlText As String, ByVal ControlTag As String, ByVal toPanel As Panel)
         Dim laContrl As New Label

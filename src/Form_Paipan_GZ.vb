@@ -95,7 +95,7 @@ L0:
         End If
         SubMain.SaveGZ_form.Label_Name.Text = Global_ChunGZ_Name
         SubMain.SaveGZ_form.Label_Sex.Text = Global_ChunGZ_Sex
-        SubMain.Save_PersonalData_form.Label_Division.Text = ""
+        SubMain.SaveGZ_form.Label_Division.Text = ""
         SubMain.SaveGZ_form.Label_GZ.Text = Global_ChunGZ_AllsizhuGZ
         SubMain.SaveGZ_form.Show()
     End Sub

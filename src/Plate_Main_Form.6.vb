@@ -137,6 +137,11 @@ Partial Public Class Plate_Main_Form
     Private Sub ToolStripMenuItem_Save_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_Save.Click
         If ChungzPaipan_inputForm.Visible = False Then
             PersonInfo_Frm.Show()
+            Save_PersonalData_form.Label_Name.Text = Global_BirPaipan_Name
+            Save_PersonalData_form.Label_Sex.Text = Global_BirPaipan_Sex
+            Save_PersonalData_form.Label_Division.Text = Global_Province_BirPaipan & Global_City_BirPaipan & Global_Country_BirPaipan
+            Save_PersonalData_form.Label_Birthday.Text = Format(Global_BirPaipan_GLBirthday, "yyyy/MM/dd H:mm")
+            Save_PersonalData_form.Label_GZ.Text = Global_BirPaipan_AllsizhuGZ
             Save_PersonalData_form.Show()
         Else
             MessageBox.Show("请先关闭干支排盘窗口。")
@@ -317,6 +322,8 @@ Partial Public Class Plate_Main_Form
                 Call Form_StarsList.Stars_Paipan(
                 Global_ChunGZ_AllsizhuGZ, ComboBox_Yun.Text.Substring(0, 1), ComboBox_Yun.Text.Substring(1, 1),
                 Temp_Liunian_Sizhu.Substring(0, 1), Temp_Liunian_Sizhu.Substring(1, 1))
+                If Not Frm_GanZhiHechong.IsDisposed Then Frm_GanZhiHechong.SizhuGanzhiHechong(Global_ChunGZ_AllsizhuGZ, ComboBox_Yun.Text.Substring(0, 1),
+                    ComboBox_Yun.Text.Substring(1, 1), Temp_Liunian_Sizhu.Substring(0, 1), Temp_Liunian_Sizhu.Substring(1, 1))
             End If
         End If
         Remark_run()

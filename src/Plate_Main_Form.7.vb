@@ -384,7 +384,7 @@ Partial Public Class Plate_Main_Form
             End If
         End If
 
-        If Not Frm_GanZhiHechong Is Nothing Then
+        If Not Frm_GanZhiHechong Is Nothing AndAlso Not Frm_GanZhiHechong.IsDisposed Then
             If Global_ifChunGZPaipan = False Then
                 Frm_GanZhiHechong.SizhuGanzhiHechong(Global_BirPaipan_AllsizhuGZ, ComboBox_Yun.Text.Substring(0, 1), ComboBox_Yun.Text.Substring(1, 1), tmpgz_liu.Substring(0, 1), tmpgz_liu.Substring(1, 1))
             Else

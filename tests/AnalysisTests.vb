@@ -108,18 +108,36 @@ Public Class AnalysisTests
              End Sub)
     End Sub
 
-    ''' <summary>Jobs 23 and 30: the main window's buttons open the 干支合冲 and business windows.</summary>
+    ''' <summary>
+    ''' Jobs 23 and 30: the main window's buttons open the 干支合冲 and business windows. A closed
+    ''' 干支合冲 window stops no cast; the reopened one lists the pillars' stem combinations and
+    ''' branch relations, none left from the chart before, and those the chosen luck and flow year
+    ''' bring in.
+    ''' </summary>
     <Fact>
     Public Sub MainWindow_OpensHechongAndBusiness()
+        Dim shown As Func(Of Panel, String) = Function(p) String.Join(" ", p.Controls.OfType(Of Label)().Skip(1).Select(Function(l) l.Text))
         OnUI(Sub()
                  SubMain.Main_Window.Button_Hechong.PerformClick()
-                 Assert.True(SubMain.Frm_GanZhiHechong.Visible)
                  SubMain.Frm_GanZhiHechong.Close()
                  CastPillars("甲子丙寅己巳甲子")
+                 Assert.False(Global_ifChunGZinputError)
                  SubMain.Main_Window.Button_Hechong.PerformClick()
                  Assert.True(SubMain.Frm_GanZhiHechong.Visible)
-                 Assert.Contains("甲己中正合土", SubMain.Frm_GanZhiHechong.Panel_SZTG.Controls.OfType(Of Label)().Select(Function(l) l.Text))
-                 SubMain.Frm_GanZhiHechong.Hide()
+                 CastPillars("癸亥乙卯甲寅戊辰")
+                 Dim plate = SubMain.Plate_Main_Frm
+                 plate.RadioButton_selDY1.PerformClick()
+                 Assert.StartsWith("丑辰破", shown(SubMain.Frm_GanZhiHechong.Panel4))
+                 Raise(plate.ComboBox_Liunian, "OnClick", EventArgs.Empty)
+                 plate.ComboBox_Liunian.SelectedItem = "2028"
+                 plate.ComboBox_Liuyue.SelectedItem = "6"
+                 With SubMain.Frm_GanZhiHechong
+                     Assert.Equal("戊癸无情合火", shown(.Panel_SZTG))
+                     Assert.Equal("亥卯半合 寅亥合 寅亥破 寅卯半会 卯辰害 卯辰半会 寅卯辰三会", shown(.Panel3))
+                     Assert.Equal("戊癸无情合火 戊癸无情合火", shown(.Panel2))
+                     Assert.Equal("丑辰破 申亥害 寅申冲 寅申刑", shown(.Panel4))
+                     .Hide()
+                 End With
                  SubMain.Main_Window.Button_Business.PerformClick()
                  Assert.True(SubMain.Business_Frm.Visible)
                  SubMain.Business_Frm.Close()

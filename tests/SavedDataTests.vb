@@ -52,6 +52,9 @@ Public Class SavedDataTests
                  SubMain.PersonInfo_Frm.Refresh_BirthdayWin_Auto("存生日", "女", #3/8/1985 14:20:00#, 0, 0, 0, 0, 0, {"广东省", "深圳市", "南山区", ""}, True, False, True, False)
                  SubMain.PersonInfo_Frm.Paipan_ConfirmKeyDwon()
                  SubMain.Plate_Main_Frm.ToolStripMenuItem_Save.PerformClick()
+                 With SubMain.Save_PersonalData_form
+                     Assert.Equal({"存生日", "女", "广东省深圳市南山区", "1985/03/08 14:20"}, {.Label_Name.Text, .Label_Sex.Text, .Label_Division.Text, .Label_Birthday.Text})
+                 End With
                  SubMain.Save_PersonalData_form.Button_Save.PerformClick()
                  '开机从最后一条保存数据排盘（Select TOP 1）
                  SubMain.PersonInfo_Frm.Refresh_BirthdayWin_Auto("别人", "男", #1/1/2000#, 0, 0, 0, 0, 0, {"广东省", "深圳市", "南山区", ""}, True, False, True, False)
