@@ -1230,7 +1230,7 @@ Public Class Form_ZeriDetail
 
 
         '判断是否已经添加过同名文档,则不复制
-        If System.IO.File.Exists(ZerishuFile) = False Then
+        If System.IO.File.Exists(ZerishuFile.Replace("\", System.IO.Path.DirectorySeparatorChar)) = False Then
             Try
                 System.IO.File.Copy(filePath, ZerishuFile, True)
             Catch Ex As Exception

@@ -206,7 +206,7 @@ Partial Class Frm_Panduan
         Me.Button_Panduan.Location = New System.Drawing.Point(323, 568)
         Me.Button_Panduan.Margin = New System.Windows.Forms.Padding(4)
         Me.Button_Panduan.Name = "Button_Panduan"
-        Me.Button_Panduan.Size = New System.Drawing.Size(100, 29)
+        Me.Button_Panduan.Size = New System.Drawing.Size(100, 34)
         Me.Button_Panduan.TabIndex = 1
         Me.Button_Panduan.Text = "显示结果"
         Me.Button_Panduan.UseVisualStyleBackColor = True

@@ -73,6 +73,7 @@ Partial Public Class Frm_RenyuanSiling
                 InputText_Combobox()
             Catch ex As Exception
                 MessageBox.Show("请完整填写所有数据！")
+                Exit Sub
             End Try
 
             'DIY数据写入数据库
@@ -160,15 +161,13 @@ CloseConn:
         '读取DIY方案（循环读取12个月的数据）
         Dim i As Integer, j As Integer
         Dim ctl As Control
-        Try
             For Each ctl In TableLayoutPanel_Renyuan.Controls
                 If TypeOf ctl Is ComboBox Then
                     '填写分夜数
                     For i = 1 To 12
                         If ctl.Name = "ComboBox_Fenyeshu_" & i Then '官方模式(索引从1开始，故舍弃0位)
-                            ' An empty or non-numeric entry throws here; the catch below ends the
-                            ' pass, so values read before it stay copied and later ones stay
-                            ' unchanged.
+                            ' An empty or non-numeric entry throws here, and the caller's catch
+                            ' saves nothing.
                             RenyuanFenye_FenyeShu(i) = CType(ctl.Text, Integer)
                         End If
                     Next
@@ -190,8 +189,6 @@ CloseConn:
                     Next
                 End If
             Next
-        Catch ex As Exception
-        End Try
     End Sub
 
     '帮助

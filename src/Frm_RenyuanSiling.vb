@@ -68,7 +68,7 @@ Partial Public Class Frm_RenyuanSiling
             RenyuanFenye_FenyeShu(M) = 0
             For N = 1 To 4
                 RenyuanFenye_YuefenFenyeWX(M, N) = ""
-                RenyuanFenye_YuefenFenyeTS(M, 1) = 0
+                RenyuanFenye_YuefenFenyeTS(M, N) = 0
             Next
         Next
 

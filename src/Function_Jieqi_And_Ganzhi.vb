@@ -109,7 +109,7 @@ Module Function_Jieqi_And_Ganzhi
         Dim year_Li_chun As Integer
         Dim alljie As Date
         '找出立春年份
-        alljie = ALLjieqi(Riqi.Year)(2)
+        alljie = ALLjieqi(Riqi.Year)(3)
         If Riqi < alljie Then
             year_Li_chun = Riqi.Year - 1
         Else

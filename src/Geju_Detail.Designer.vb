@@ -170,7 +170,7 @@ Partial Class Geju_Detail
         Me.Label_FuOther.Font = New System.Drawing.Font("宋体", 10.28571!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_FuOther.Location = New System.Drawing.Point(439, 226)
         Me.Label_FuOther.Name = "Label_FuOther"
-        Me.Label_FuOther.Size = New System.Drawing.Size(27, 19)
+        Me.Label_FuOther.Size = New System.Drawing.Size(27, 24)
         Me.Label_FuOther.TabIndex = 47
         Me.Label_FuOther.Text = "√"
         '
@@ -190,7 +190,7 @@ Partial Class Geju_Detail
         Me.Label_Pin.Font = New System.Drawing.Font("宋体", 10.28571!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_Pin.Location = New System.Drawing.Point(347, 226)
         Me.Label_Pin.Name = "Label_Pin"
-        Me.Label_Pin.Size = New System.Drawing.Size(27, 19)
+        Me.Label_Pin.Size = New System.Drawing.Size(27, 24)
         Me.Label_Pin.TabIndex = 45
         Me.Label_Pin.Text = "√"
         '
@@ -210,7 +210,7 @@ Partial Class Geju_Detail
         Me.Label_Xiaofu.Font = New System.Drawing.Font("宋体", 10.28571!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_Xiaofu.Location = New System.Drawing.Point(256, 226)
         Me.Label_Xiaofu.Name = "Label_Xiaofu"
-        Me.Label_Xiaofu.Size = New System.Drawing.Size(27, 19)
+        Me.Label_Xiaofu.Size = New System.Drawing.Size(27, 24)
         Me.Label_Xiaofu.TabIndex = 43
         Me.Label_Xiaofu.Text = "√"
         '
@@ -230,7 +230,7 @@ Partial Class Geju_Detail
         Me.Label_Zhongfu.Font = New System.Drawing.Font("宋体", 10.28571!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_Zhongfu.Location = New System.Drawing.Point(166, 226)
         Me.Label_Zhongfu.Name = "Label_Zhongfu"
-        Me.Label_Zhongfu.Size = New System.Drawing.Size(27, 19)
+        Me.Label_Zhongfu.Size = New System.Drawing.Size(27, 24)
         Me.Label_Zhongfu.TabIndex = 41
         Me.Label_Zhongfu.Text = "√"
         '
@@ -250,7 +250,7 @@ Partial Class Geju_Detail
         Me.Label_Dafu.Font = New System.Drawing.Font("宋体", 10.28571!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_Dafu.Location = New System.Drawing.Point(76, 226)
         Me.Label_Dafu.Name = "Label_Dafu"
-        Me.Label_Dafu.Size = New System.Drawing.Size(27, 19)
+        Me.Label_Dafu.Size = New System.Drawing.Size(27, 24)
         Me.Label_Dafu.TabIndex = 39
         Me.Label_Dafu.Text = "√"
         '
@@ -270,7 +270,7 @@ Partial Class Geju_Detail
         Me.Label_GuiOther.Font = New System.Drawing.Font("宋体", 10.28571!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_GuiOther.Location = New System.Drawing.Point(439, 193)
         Me.Label_GuiOther.Name = "Label_GuiOther"
-        Me.Label_GuiOther.Size = New System.Drawing.Size(27, 19)
+        Me.Label_GuiOther.Size = New System.Drawing.Size(27, 24)
         Me.Label_GuiOther.TabIndex = 37
         Me.Label_GuiOther.Text = "√"
         '
@@ -290,7 +290,7 @@ Partial Class Geju_Detail
         Me.Label_Jian.Font = New System.Drawing.Font("宋体", 10.28571!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_Jian.Location = New System.Drawing.Point(347, 193)
         Me.Label_Jian.Name = "Label_Jian"
-        Me.Label_Jian.Size = New System.Drawing.Size(27, 19)
+        Me.Label_Jian.Size = New System.Drawing.Size(27, 24)
         Me.Label_Jian.TabIndex = 35
         Me.Label_Jian.Text = "√"
         '
@@ -310,7 +310,7 @@ Partial Class Geju_Detail
         Me.Label_Xiaogui.Font = New System.Drawing.Font("宋体", 10.28571!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_Xiaogui.Location = New System.Drawing.Point(256, 193)
         Me.Label_Xiaogui.Name = "Label_Xiaogui"
-        Me.Label_Xiaogui.Size = New System.Drawing.Size(27, 19)
+        Me.Label_Xiaogui.Size = New System.Drawing.Size(27, 24)
         Me.Label_Xiaogui.TabIndex = 33
         Me.Label_Xiaogui.Text = "√"
         '
@@ -330,7 +330,7 @@ Partial Class Geju_Detail
         Me.Label_Zhonggui.Font = New System.Drawing.Font("宋体", 10.28571!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_Zhonggui.Location = New System.Drawing.Point(166, 193)
         Me.Label_Zhonggui.Name = "Label_Zhonggui"
-        Me.Label_Zhonggui.Size = New System.Drawing.Size(27, 19)
+        Me.Label_Zhonggui.Size = New System.Drawing.Size(27, 24)
         Me.Label_Zhonggui.TabIndex = 31
         Me.Label_Zhonggui.Text = "√"
         '
@@ -350,7 +350,7 @@ Partial Class Geju_Detail
         Me.Label_Dagui.Font = New System.Drawing.Font("宋体", 10.28571!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_Dagui.Location = New System.Drawing.Point(76, 193)
         Me.Label_Dagui.Name = "Label_Dagui"
-        Me.Label_Dagui.Size = New System.Drawing.Size(27, 19)
+        Me.Label_Dagui.Size = New System.Drawing.Size(27, 24)
         Me.Label_Dagui.TabIndex = 29
         Me.Label_Dagui.Text = "√"
         '
@@ -370,7 +370,7 @@ Partial Class Geju_Detail
         Me.Label_Lantaimiaoxuan.Font = New System.Drawing.Font("宋体", 10.28571!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_Lantaimiaoxuan.Location = New System.Drawing.Point(550, 119)
         Me.Label_Lantaimiaoxuan.Name = "Label_Lantaimiaoxuan"
-        Me.Label_Lantaimiaoxuan.Size = New System.Drawing.Size(27, 19)
+        Me.Label_Lantaimiaoxuan.Size = New System.Drawing.Size(27, 24)
         Me.Label_Lantaimiaoxuan.TabIndex = 27
         Me.Label_Lantaimiaoxuan.Text = "√"
         '
@@ -390,7 +390,7 @@ Partial Class Geju_Detail
         Me.Label_Wuxingjingji.Font = New System.Drawing.Font("宋体", 10.28571!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_Wuxingjingji.Location = New System.Drawing.Point(392, 120)
         Me.Label_Wuxingjingji.Name = "Label_Wuxingjingji"
-        Me.Label_Wuxingjingji.Size = New System.Drawing.Size(27, 19)
+        Me.Label_Wuxingjingji.Size = New System.Drawing.Size(27, 24)
         Me.Label_Wuxingjingji.TabIndex = 25
         Me.Label_Wuxingjingji.Text = "√"
         '
@@ -410,7 +410,7 @@ Partial Class Geju_Detail
         Me.Label_Yuanhai.Font = New System.Drawing.Font("宋体", 10.28571!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_Yuanhai.Location = New System.Drawing.Point(236, 121)
         Me.Label_Yuanhai.Name = "Label_Yuanhai"
-        Me.Label_Yuanhai.Size = New System.Drawing.Size(27, 19)
+        Me.Label_Yuanhai.Size = New System.Drawing.Size(27, 24)
         Me.Label_Yuanhai.TabIndex = 23
         Me.Label_Yuanhai.Text = "√"
         '
@@ -430,7 +430,7 @@ Partial Class Geju_Detail
         Me.Label_Sanming.Font = New System.Drawing.Font("宋体", 10.28571!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_Sanming.Location = New System.Drawing.Point(76, 122)
         Me.Label_Sanming.Name = "Label_Sanming"
-        Me.Label_Sanming.Size = New System.Drawing.Size(27, 18)
+        Me.Label_Sanming.Size = New System.Drawing.Size(27, 24)
         Me.Label_Sanming.TabIndex = 21
         Me.Label_Sanming.Text = "√"
         '

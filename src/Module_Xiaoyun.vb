@@ -10,8 +10,13 @@ Module Module_Xiaoyun
         Return ShunniPai(MonthTG & MonthDZ, NannvYingyang, 10)
     End Function
 
-    '小运：从时柱起，顺逆同大运，一岁一步，共100步
+    '小运，一岁一步，共100步。醉醒子法（Setting_Xiaoyun = 2）：从时柱起，顺逆同大运；
+    '珞琭子法（Setting_Xiaoyun = 1）：男以丙寅顺行，女以壬申逆行，首步即丙寅、壬申
     Public Function Ganzhi_Xiaoyun(TimeGZ As String, NannvYingyang As String) As String()
+        If Setting_Xiaoyun = 1 Then
+            If NannvYingyang.EndsWith("男") Then Return ShunniPai("乙丑", "阳男", 100)   '乙丑的下一柱为丙寅，顺行
+            Return ShunniPai("癸酉", "阳女", 100)   '癸酉的上一柱为壬申，逆行
+        End If
         Return ShunniPai(TimeGZ, NannvYingyang, 100)
     End Function
 

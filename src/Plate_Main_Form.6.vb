@@ -37,8 +37,12 @@ Partial Public Class Plate_Main_Form
     ''' Moving over the chart hides the edit boxes and restores their texts from TextInfo and
     ''' TextWXXQ, discarding anything typed into them.
     ''' </summary>
+    Dim lastMousePosition As Point
     Private Sub PictureBox_Main_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox_SelectedDayun.MouseMove,
             PictureBox_SelectedLiunian.MouseMove, PictureBox_Main.MouseMove
+        '鼠标未移动（Mono在单击后同一位置发出的移动）时不隐藏刚显示的文本框
+        If MousePosition = lastMousePosition Then Exit Sub
+        lastMousePosition = MousePosition
         Main_Window.Label_Status.Text = "专业盘界面：可通过右上侧按钮打开命宫胎元盘和流月日时盘"
         TextBox_Info.Text = TextInfo
         TextBox_Info.Hide()

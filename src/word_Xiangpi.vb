@@ -897,7 +897,7 @@ Public Class word_Xiangpi
         '编号部分****************
         TargetFile = "D:\2工作\自媒体\1 八字命理\3 客户资料\命书\" + BianhaoString + "-BRIMETO-" + yearString + monthstring + daystring + DengjiString + "-" + ShunxuString + ".doc"
 
-        If Not File.Exists(TargetFile) Then '判断是否已有存在文件，否则无法新开，若无重复文件，新创建
+        If Not File.Exists(TargetFile.Replace("\", Path.DirectorySeparatorChar)) Then '判断是否已有存在文件，否则无法新开，若无重复文件，新创建
             Try
                 File.Copy(SourceFile, TargetFile, True)
             Catch ex As Exception

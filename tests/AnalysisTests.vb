@@ -94,6 +94,16 @@ Public Class AnalysisTests
                  frm.Button_Modify.PerformClick()
                  frm.ComboBox_Fenye1_TS1.Text = "7"
                  frm.Button_Save.PerformClick()
+                 ' An emptied day box saves nothing.
+                 frm.Button_Modify.PerformClick()
+                 frm.ComboBox_Fenye1_TS1.Text = ""
+                 Dim before As Integer = Messages.Count
+                 frm.Button_Save.PerformClick()
+                 Assert.Equal({"请完整填写所有数据！"}, Messages.Skip(before).Where(Function(m) Not m.StartsWith("此操作会覆盖")))
+                 ' 渊海子平 gives 午 a third part; the custom table, with two, keeps none of it.
+                 frm.ComboBox_SelectRenyuan.SelectedIndex = 1
+                 frm.ComboBox_SelectRenyuan.SelectedIndex = 2
+                 Assert.Equal(0, RenyuanFenye_YuefenFenyeTS(7, 3))
                  frm.ComboBox_SelectRenyuan.SelectedIndex = 0
                  Assert.Equal(1, Setting_RenYuanfenyeMode)
                  frm.Close()

@@ -2,7 +2,7 @@ Namespace telneria.Tests
 ''' <summary>
 ''' Jobs 2 to 6 and 11 through the running program: birthday chart, quick input, place search, true
 ''' solar time, pillars chart, history and back; then the lunar leap-month conversion and the
-''' 大运/小运 direction rule they rest on.
+''' 大运/小运 rules they rest on (direction, the 小运 method of the settings, the yearly 立春 list).
 ''' </summary>
 Public Class BirthdayTests
     Private Shared Function Shenzhen() As String()
@@ -175,6 +175,17 @@ Public Class BirthdayTests
                  Cast("丁", "女", #5/15/1990 8:30:00 AM#, Shenzhen(), False, False)
                  Assert.Equal("庚辰", Global_BirPaipan_DayunGZ(0))
                  Assert.Equal("己卯", Global_BirPaipan_XiaoyunGZ(0))
+                 '设置为珞琭子法：男以丙寅顺行，女以壬申逆行
+                 Setting_Xiaoyun = 1
+                 Cast("丁", "男", #5/17/1990 8:30:00 AM#, Shenzhen(), False, False)
+                 Dim nan() As String = Global_BirPaipan_XiaoyunGZ.Take(3).ToArray()
+                 Cast("丁", "女", #5/17/1990 8:30:00 AM#, Shenzhen(), False, False)
+                 Setting_Xiaoyun = 2
+                 Assert.Equal({"丙寅", "丁卯", "戊辰"}, nan)
+                 Assert.Equal({"壬申", "辛未", "庚午"}, Global_BirPaipan_XiaoyunGZ.Take(3))
+                 '小寒与立春之间出生，逐年立春从上一年的立春排起
+                 Cast("丁", "女", #1/20/1990 8:30:00 AM#, Shenzhen(), False, False)
+                 Assert.Equal(1989, Gloabal_BirPaipan_EveryYearLichunTime(0).Year)
                  SubMain.PersonInfo_Frm.Hide()
              End Sub)
     End Sub

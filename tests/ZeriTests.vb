@@ -97,6 +97,10 @@ Public Class ZeriTests
                  Assert.Contains(charts(1), DetailBox(1, "TextBox_SelTime_Detail").Text)
                  SubMain.Frm_ZeriDetail.TextBox_Wechat.Text = wechat
                  KeepingMainWindow(Sub() SubMain.Frm_ZeriDetail.Button_WriteWord.PerformClick())
+                 Messages.Clear()
+                 SubMain.Frm_ZeriDetail.Show()
+                 KeepingMainWindow(Sub() SubMain.Frm_ZeriDetail.Button_WriteWord.PerformClick())
+                 Assert.Contains("存在相同命书文件，请修改文件名", Messages)
              End Sub)
         Dim doc As String = File.ReadAllText(Root & "3 客户资料/择日书/" & wechat & "-择吉-BRIMETO-" & Now.ToString("yyyyMMdd") & "-A.doc")
         Assert.Contains("编号：" & wechat & "-择吉-BRIMETO-", doc)
@@ -117,6 +121,10 @@ Public Class ZeriTests
                  Dim xp As word_Xiangpi = Opened(Of word_Xiangpi)()
                  xp.TextBox_WechatNumber.Text = number
                  KeepingMainWindow(Sub() xp.Button_Write.PerformClick())
+                 Messages.Clear()
+                 xp.Show()
+                 KeepingMainWindow(Sub() xp.Button_Write.PerformClick())
+                 Assert.Contains("存在相同命书文件，请修改文件名", Messages)
              End Sub)
         Dim doc As String = File.ReadAllText(Root & "3 客户资料/命书/" & number & "-BRIMETO-" & Now.ToString("yyyyMMdd") & "A-A.doc")
         Assert.Contains("编号：" & number & "-BRIMETO-", doc)
