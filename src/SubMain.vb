@@ -332,7 +332,7 @@ Module SubMain
         Try
             Dim updateUrl As String
 
-            updateUrl = "https://www.update-server.example/software/xfbz/version.txt"
+            updateUrl = System.Configuration.ConfigurationManager.AppSettings("UpdateUrl")
             Dim request As Net.HttpWebRequest = Net.WebRequest.Create(New System.Uri(updateUrl))
             request.Method = "GET"
             ' No Timeout is set, so the HttpWebRequest default applies while the splash waits.
