@@ -33,11 +33,11 @@ Partial Public Class Plate_Main_Form
         Main_Window.Label_Status.Text = "流年月日时盘：干支采用公历日期（非真太阳时）"
     End Sub
 
+    Dim lastMousePosition As Point
     ''' <summary>
     ''' Moving over the chart hides the edit boxes and restores their texts from TextInfo and
     ''' TextWXXQ, discarding anything typed into them.
     ''' </summary>
-    Dim lastMousePosition As Point
     Private Sub PictureBox_Main_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox_SelectedDayun.MouseMove,
             PictureBox_SelectedLiunian.MouseMove, PictureBox_Main.MouseMove
         '鼠标未移动（Mono在单击后同一位置发出的移动）时不隐藏刚显示的文本框
