@@ -50,7 +50,9 @@ Partial Class Business_Form
         '
         'WebBrowser
         '
+        Me.WebBrowser.ContextMenuStrip = Me.ContextMenuStrip_Business
         Me.WebBrowser.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WebBrowser.IsWebBrowserContextMenuEnabled = False
         Me.WebBrowser.Location = New System.Drawing.Point(0, 0)
         Me.WebBrowser.MinimumSize = New System.Drawing.Size(20, 20)
         Me.WebBrowser.Name = "WebBrowser"
