@@ -6,9 +6,9 @@ Public Class Business_Form
 
     End Sub
 
-    '鼠标指向的时候提示
-    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles MyBase.MouseMove
-        ' Runs on mouse moves over the form itself; the browser fills the whole client area.
+    '窗体激活的时候提示
+    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
+        ' Runs when the form is activated; the browser fills the whole client area.
         Main_Window.Label_Status.Text = "可打赏作者，或寻求商务合作。"
     End Sub
     '帮助
