@@ -6,7 +6,7 @@ Public Class Division_Quickly
     Dim controlSX As Integer
     Dim outputDivision() As String
     ''' <summary>
-    ''' Fixed slots 0 to 100, kept between searches. A clicked result button reads its row from
+    ''' Slots 0 to 100 at first, grown as needed, kept between searches. A clicked result button reads its row from
     ''' these, so they must stay unchanged until the next search.
     ''' </summary>
     Dim tempProvince(100), tempCity(100), tempCountry(100) As String
@@ -95,6 +95,9 @@ Public Class Division_Quickly
                     ' Prefix match: the cell is cut to the input's length, and Like uses that cut
                     ' text as the pattern.
                     If InputText Like mdbDataSet_AppRun.Tables("Countrys").Rows(j)(i).ToString.Substring(0, InputText.Length) Then
+                        If CountInputDivision > UBound(tempProvince) Then
+                            ReDim Preserve tempProvince(CountInputDivision * 2), tempCity(CountInputDivision * 2), tempCountry(CountInputDivision * 2)
+                        End If
                         '将所有满足条件的数据写入临时数组
                         Dim tempcolumnName As String = mdbDataSet_AppRun.Tables("Countrys").Columns.Item(i).ColumnName
                         '只有列名中存在"市级单位"字样才行
