@@ -143,7 +143,7 @@ Public Class Form_GanZhiHechong
             If lalast.Left + lalast.Width < toPanel.Width Then
                 .Location = New Point(lalast.Left + lalast.Width, lalast.Top)
             Else
-                .Location = New Point(lalast.Left + lalast.Width, lalast.Top + lalast.Height + 3)
+                .Location = New Point(0, lalast.Top + lalast.Height + 3)
             End If
         End With
         toPanel.Controls.Add(laContrl)
@@ -569,19 +569,19 @@ Errpro:
         Dim LiuheDZ As String = ""
         ' Given the two outer branches of a trine, this returns the missing centre, for example 申
         ' and 辰 give 子. Any other input returns "".
-        If (riDZ = "申" And shiDZ = "辰") Or (shiDZ = "辰" And riDZ = "申") Then
+        If (riDZ = "申" And shiDZ = "辰") Or (riDZ = "辰" And shiDZ = "申") Then
             LiuheDZ = "子"
         End If
 
-        If (riDZ = "亥" And shiDZ = "未") Or (shiDZ = "未" And riDZ = "亥") Then
+        If (riDZ = "亥" And shiDZ = "未") Or (riDZ = "未" And shiDZ = "亥") Then
             LiuheDZ = "卯"
         End If
 
-        If (riDZ = "寅" And shiDZ = "戌") Or (shiDZ = "戌" And riDZ = "寅") Then
+        If (riDZ = "寅" And shiDZ = "戌") Or (riDZ = "戌" And shiDZ = "寅") Then
             LiuheDZ = "午"
         End If
 
-        If (riDZ = "巳" And shiDZ = "丑") Or (shiDZ = "丑" And riDZ = "巳") Then
+        If (riDZ = "巳" And shiDZ = "丑") Or (riDZ = "丑" And shiDZ = "巳") Then
             LiuheDZ = "酉"
         End If
 
@@ -595,19 +595,19 @@ Errpro:
         Dim LiuheDZ As String = ""
         ' Given the two outer branches of a seasonal group, this returns the missing middle
         ' branch, for example 亥 and 丑 give 子.
-        If (riDZ = "亥" And shiDZ = "丑") Or (shiDZ = "丑" And riDZ = "亥") Then
+        If (riDZ = "亥" And shiDZ = "丑") Or (riDZ = "丑" And shiDZ = "亥") Then
             LiuheDZ = "子"
         End If
 
-        If (riDZ = "寅" And shiDZ = "辰") Or (shiDZ = "辰" And riDZ = "寅") Then
+        If (riDZ = "寅" And shiDZ = "辰") Or (riDZ = "辰" And shiDZ = "寅") Then
             LiuheDZ = "卯"
         End If
 
-        If (riDZ = "巳" And shiDZ = "未") Or (shiDZ = "未" And riDZ = "巳") Then
+        If (riDZ = "巳" And shiDZ = "未") Or (riDZ = "未" And shiDZ = "巳") Then
             LiuheDZ = "午"
         End If
 
-        If (riDZ = "申" And shiDZ = "戌") Or (shiDZ = "戌" And riDZ = "申") Then
+        If (riDZ = "申" And shiDZ = "戌") Or (riDZ = "戌" And shiDZ = "申") Then
             LiuheDZ = "酉"
         End If
 
@@ -621,51 +621,51 @@ Errpro:
         Dim LiuheDZ As String = ""
         ' For branches two apart, this returns the one between them, for example 子 and 寅 give 丑.
         ' The twelve pairs are all distinct, so at most one If matches.
-        If (riDZ = "子" And shiDZ = "寅") Or (shiDZ = "寅" And riDZ = "子") Then
+        If (riDZ = "子" And shiDZ = "寅") Or (riDZ = "寅" And shiDZ = "子") Then
             LiuheDZ = "丑"
         End If
 
-        If (riDZ = "丑" And shiDZ = "卯") Or (shiDZ = "卯" And riDZ = "丑") Then
+        If (riDZ = "丑" And shiDZ = "卯") Or (riDZ = "卯" And shiDZ = "丑") Then
             LiuheDZ = "寅"
         End If
 
-        If (riDZ = "寅" And shiDZ = "辰") Or (shiDZ = "辰" And riDZ = "寅") Then
+        If (riDZ = "寅" And shiDZ = "辰") Or (riDZ = "辰" And shiDZ = "寅") Then
             LiuheDZ = "卯"
         End If
 
-        If (riDZ = "卯" And shiDZ = "巳") Or (shiDZ = "巳" And riDZ = "卯") Then
+        If (riDZ = "卯" And shiDZ = "巳") Or (riDZ = "巳" And shiDZ = "卯") Then
             LiuheDZ = "辰"
         End If
 
-        If (riDZ = "辰" And shiDZ = "午") Or (shiDZ = "午" And riDZ = "辰") Then
+        If (riDZ = "辰" And shiDZ = "午") Or (riDZ = "午" And shiDZ = "辰") Then
             LiuheDZ = "巳"
         End If
 
-        If (riDZ = "巳" And shiDZ = "未") Or (shiDZ = "未" And riDZ = "巳") Then
+        If (riDZ = "巳" And shiDZ = "未") Or (riDZ = "未" And shiDZ = "巳") Then
             LiuheDZ = "午"
         End If
 
-        If (riDZ = "午" And shiDZ = "申") Or (shiDZ = "申" And riDZ = "午") Then
+        If (riDZ = "午" And shiDZ = "申") Or (riDZ = "申" And shiDZ = "午") Then
             LiuheDZ = "未"
         End If
 
-        If (riDZ = "未" And shiDZ = "酉") Or (shiDZ = "酉" And riDZ = "未") Then
+        If (riDZ = "未" And shiDZ = "酉") Or (riDZ = "酉" And shiDZ = "未") Then
             LiuheDZ = "申"
         End If
 
-        If (riDZ = "申" And shiDZ = "戌") Or (shiDZ = "戌" And riDZ = "申") Then
+        If (riDZ = "申" And shiDZ = "戌") Or (riDZ = "戌" And shiDZ = "申") Then
             LiuheDZ = "酉"
         End If
 
-        If (riDZ = "酉" And shiDZ = "亥") Or (shiDZ = "亥" And riDZ = "酉") Then
+        If (riDZ = "酉" And shiDZ = "亥") Or (riDZ = "亥" And shiDZ = "酉") Then
             LiuheDZ = "戌"
         End If
 
-        If (riDZ = "戌" And shiDZ = "子") Or (shiDZ = "子" And riDZ = "戌") Then
+        If (riDZ = "戌" And shiDZ = "子") Or (riDZ = "子" And shiDZ = "戌") Then
             LiuheDZ = "亥"
         End If
 
-        If (riDZ = "亥" And shiDZ = "丑") Or (shiDZ = "丑" And riDZ = "亥") Then
+        If (riDZ = "亥" And shiDZ = "丑") Or (riDZ = "丑" And shiDZ = "亥") Then
             LiuheDZ = "子"
         End If
 
@@ -676,29 +676,34 @@ Errpro:
     '----------------------生成地支三合五会的一个
     Private Function Split_Determine_DZ_sanhe(ByVal NZ As String, ByVal YZ As String, ByVal RZ As String, ByVal SZ As String) As String
         On Error GoTo Errpro
-        ' Select Case True runs the first case that holds, and these cases have empty bodies, so
-        ' execution continues past End Select. With no full trine among the four branches, Case
+        ' Select Case True runs the first case that holds, and these cases only record the trine's
+        ' centre, so execution continues past End Select. With no full trine among the four branches, Case
         ' Else exits and returns Nothing. InStr works here because each branch is one character.
+        Dim cZhong As String = ""
         Select Case True
             Case InStr(NZ & YZ & RZ & SZ, "申") > 0 And InStr(NZ & YZ & RZ & SZ, "子") > 0 And InStr(NZ & YZ & RZ & SZ, "辰") > 0
+                cZhong = "子"
             Case InStr(NZ & YZ & RZ & SZ, "亥") > 0 And InStr(NZ & YZ & RZ & SZ, "卯") > 0 And InStr(NZ & YZ & RZ & SZ, "未") > 0
+                cZhong = "卯"
             Case InStr(NZ & YZ & RZ & SZ, "寅") > 0 And InStr(NZ & YZ & RZ & SZ, "午") > 0 And InStr(NZ & YZ & RZ & SZ, "戌") > 0
+                cZhong = "午"
             Case InStr(NZ & YZ & RZ & SZ, "巳") > 0 And InStr(NZ & YZ & RZ & SZ, "酉") > 0 And InStr(NZ & YZ & RZ & SZ, "丑") > 0
+                cZhong = "酉"
             Case Else
                 Exit Function
         End Select
 
         Dim cCgang As String = ""
-        ' Pillars are checked in year, month, day, hour order. The first one holding any of 子午卯酉
-        ' is used. A complete trine always contains one of these, so cCgang is set whenever this
+        ' Pillars are checked in year, month, day, hour order. The first one holding the centre of
+        ' the trine found above is used. The complete trine always contains it, so cCgang is set whenever this
         ' point is reached.
-        If NZ = "子" Or NZ = "午" Or NZ = "卯" Or NZ = "酉" Then
+        If NZ = cZhong Then
             cCgang = GJ_DZ_Canggan(0, 0) & GJ_DZ_Canggan(0, 1)
-        ElseIf YZ = "子" Or YZ = "午" Or YZ = "卯" Or YZ = "酉" Then
+        ElseIf YZ = cZhong Then
             cCgang = GJ_DZ_Canggan(1, 0) & GJ_DZ_Canggan(1, 1)
-        ElseIf RZ = "子" Or RZ = "午" Or RZ = "卯" Or RZ = "酉" Then
+        ElseIf RZ = cZhong Then
             cCgang = GJ_DZ_Canggan(2, 0) & GJ_DZ_Canggan(2, 1)
-        ElseIf SZ = "子" Or SZ = "午" Or SZ = "卯" Or SZ = "酉" Then
+        ElseIf SZ = cZhong Then
             cCgang = GJ_DZ_Canggan(3, 0) & GJ_DZ_Canggan(3, 1)
         End If
         Return cCgang
