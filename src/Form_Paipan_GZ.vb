@@ -49,13 +49,15 @@ Public Class Form_Paipan_GZ
     End Sub
 
     Private Sub Button_Confirm_Click(sender As Object, e As EventArgs) Handles Button_Confirm.Click
-        ' Any error in the charting run ends the handler silently, with no message.
+        ' Any error in the charting run ends the handler and is reported in a message.
         On Error GoTo L0
         ChunGZPaipan_ConfirmKeyDwon()
         If Global_ifChunGZinputError = False Then
             MessageBox.Show("干支排盘已经完成！")
         End If
+        Exit Sub
 L0:
+        MessageBox.Show("排盘出错：" & Err.Description)
     End Sub
     Public Sub ChunGZPaipan_ConfirmKeyDwon()
         Dim AType_ChungZ_Name As String = Me.TextBox_Name.Text
