@@ -44,6 +44,7 @@ Public Class Form_SaveGZ
         Dim path_dir As String = path
         Dim myconn As New System.Data.OleDb.OleDbConnection
         Dim Pancizhu As String = Me.TextBox_Remark.Text
+        Dim mycomm As System.Data.OleDb.OleDbCommand = Nothing
         Try
             myconn.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & path_dir & ";Persist Security Info=False;"
             myconn.Open()
@@ -51,7 +52,7 @@ Public Class Form_SaveGZ
 
             ' OLE DB ignores parameter names and binds the five values by position, so their order
             ' must match the column list in strsav.
-            Dim mycomm As New System.Data.OleDb.OleDbCommand(strsav, myconn)
+            mycomm = New System.Data.OleDb.OleDbCommand(strsav, myconn)
             ' Null globals are stored as empty strings.
             mycomm.Parameters.AddWithValue("?", If(Global_ChunGZ_Name, ""))
             mycomm.Parameters.AddWithValue("?", If(Global_ChunGZ_Sex, ""))
@@ -71,6 +72,8 @@ Public Class Form_SaveGZ
             Main_Window.Focus()
         Catch ex As Exception
             MessageBox.Show("写入数据失败，请检查数据库是否有损坏！")
+            If mycomm IsNot Nothing Then mycomm.Dispose()
+            If myconn IsNot Nothing Then myconn.Dispose()
         End Try
         App_GCcollect()
     End Sub
