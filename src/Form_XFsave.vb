@@ -6,8 +6,8 @@ Namespace telneria
 Public Class Form_XFsave
 
     ''' <summary>
-    ''' Cancelling the close keeps this instance alive so it can be shown again. Load fires only on
-    ''' the first show, so the labels keep their first values while Save reads the globals afresh.
+    ''' Cancelling the close keeps this instance alive so it can be shown again. The labels are
+    ''' refreshed each time the form becomes visible, so they match the globals that Save reads.
     ''' </summary>
     Private Sub Form_XFsave_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         e.Cancel = True
@@ -16,7 +16,7 @@ Public Class Form_XFsave
     End Sub
 
 
-    Private Sub Form_XFsave_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Form_XFsave_Load(sender As Object, e As EventArgs) Handles MyBase.Load, MyBase.VisibleChanged
         Label_Name.Text = Global_BirPaipan_Name
         Label_Sex.Text = Global_BirPaipan_Sex
         Label_BornDivision.Text = Global_Province_BirPaipan + " " + Global_City_BirPaipan + " " + Global_Country_BirPaipan
@@ -26,8 +26,14 @@ Public Class Form_XFsave
     End Sub
 
     Private Sub Button_Save_Click(sender As Object, e As EventArgs) Handles Button_Save.Click
-        ' CInt throws on empty or non-numeric text, before any connection opens.
-        Dim CiShu As Integer = CInt(TextBox_zixunCISHU.Text)
+        ' Empty or non-numeric text is refused with a message, before any connection opens.
+        Dim CiShu As Integer
+        Try
+            CiShu = CInt(TextBox_zixunCISHU.Text)
+        Catch ex As Exception
+            MessageBox.Show("咨询次数必须是数字！")
+            Exit Sub
+        End Try
         Dim Money As Double
         If TextBox_Money.Text <> "" Then
             ' Val reads only the leading number, so "12.5元" gives 12.5 and "abc" gives 0.
@@ -38,7 +44,6 @@ Public Class Form_XFsave
         Dim strPathedit As String = "D:\2工作\自媒体\1 八字命理\3 客户资料\Customer\CustomerInfo.xls"
         Dim connexcel As New OleDb.OleDbConnection
         connexcel.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0" & ";Data Source=" & strPathedit & ";Extended Properties='Excel 8.0; HDR=YES; IMEX=0;'"
-        connexcel.Open()
 
         ' OLE DB binds ? parameters by position, so the AddWithValue names are ignored. Their
         ' order must match this column list, and the sheet's first row (HDR=YES) must hold these
@@ -63,6 +68,7 @@ Public Class Form_XFsave
         cmdExcel.Parameters.AddWithValue("@Fenxi", TextBox_Fenxi.Text)
         cmdExcel.Parameters.AddWithValue("@Money", CStr(Money))
         Try
+            connexcel.Open()
             cmdExcel.ExecuteNonQuery()
             MessageBox.Show("保存客户信息成功！")
             Me.Hide()
