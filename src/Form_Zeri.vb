@@ -422,7 +422,7 @@ Public Class Form_Zeri
             Dim tempcontrol1 As Control = Frm_ZeriDetail.TableLayoutPanel_ZeriDetail.GetControlFromPosition(I, 1)
             Dim CellPos As New TableLayoutPanelCellPosition(I - 1, 0)
             Frm_ZeriDetail.TableLayoutPanel_ZeriDetail.SetCellPosition(tempcontrol, CellPos)
-            Dim CellPos1 As New TableLayoutPanelCellPosition(I - 1, 0)
+            Dim CellPos1 As New TableLayoutPanelCellPosition(I - 1, 1)
             Frm_ZeriDetail.TableLayoutPanel_ZeriDetail.SetCellPosition(tempcontrol1, CellPos1)
         Next
 
