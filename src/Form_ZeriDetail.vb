@@ -11,9 +11,11 @@ Public Class Form_ZeriDetail
 
     Private ZerishuFile As String
     Private Sub Form_ZeriDetail_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing only hides the form, so its panels and values survive and it can be shown again.
-        e.Cancel = True
-        Me.Hide()
+        ' A user close only hides the form, so its panels and values survive and it can be shown again.
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
     End Sub
     Private Sub Form_ZeriDetail_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Owner = Main_Window
@@ -710,6 +712,10 @@ Public Class Form_ZeriDetail
     Public Sub ClearControl()
         Dim controls As Control
         For Each controls In TableLayoutPanel_ZeriDetail.Controls
+            If TypeOf controls Is PictureBox AndAlso DirectCast(controls, PictureBox).Image IsNot Nothing Then
+                DirectCast(controls, PictureBox).Image.Dispose()
+                DirectCast(controls, PictureBox).Image = Nothing
+            End If
             For Each SubControls As Control In controls.Controls
                 If TypeOf SubControls Is PictureBox Then
                     Dim pictureBoxs As PictureBox = DirectCast(SubControls, PictureBox)
@@ -725,7 +731,12 @@ Public Class Form_ZeriDetail
         Next
 
         '同时删除所有控件
+        Dim clearedControls(TableLayoutPanel_ZeriDetail.Controls.Count - 1) As Control
+        TableLayoutPanel_ZeriDetail.Controls.CopyTo(clearedControls, 0)
         TableLayoutPanel_ZeriDetail.Controls.Clear()
+        For Each clearedControl As Control In clearedControls
+            clearedControl.Dispose()
+        Next
         ' The table is reset to one 500-pixel column and two rows, so the next AddControl(0)
         ' starts a fresh layout.
         Me.TableLayoutPanel_ZeriDetail.ColumnCount = 1
@@ -738,17 +749,19 @@ Public Class Form_ZeriDetail
 #Region "1.点击数据库 调入择日数据子函数"
     '保存择日数据到数据库
     Private Sub Button_Save_Click(sender As Object, e As EventArgs) Handles Button_Save.Click, ToolStripMenuItem_Save.Click
+        Dim conn As New OleDbConnection
         Try
             Dim DBPath As String = ("D:\2工作\自媒体\1 八字命理\3 客户资料\择日书\Template\ZeriTempData.mdb")
-            Dim conn As New OleDbConnection
             conn.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & DBPath & ";Persist Security Info=False;"
 
             conn.Open()
+            Dim trans As OleDbTransaction = conn.BeginTransaction()
             Dim comm As New OleDbCommand
             comm.Connection = conn
+            comm.Transaction = trans
             ' The table keeps only the latest set, because all rows are removed before the
-            ' inserts. The delete and the inserts share no transaction, so an exception partway
-            ' leaves only the rows written so far.
+            ' inserts. The delete and the inserts share one transaction, so an exception partway
+            ' leaves the previously saved rows in place.
             comm.CommandText = "Delete * from ZeriData" '删除表中所有元素
             comm.CommandType = CommandType.Text
             comm.ExecuteNonQuery()
@@ -781,7 +794,9 @@ Public Class Form_ZeriDetail
 
                 ' OLE DB parameters bind by position, not by name, so the AddWithValue calls must
                 ' stay in the same order as the column list.
+                comm.Dispose()
                 comm = New OleDbCommand(sql, conn)
+                comm.Transaction = trans
                 comm.Parameters.AddWithValue("@序号", label.Text)
                 ' Prefixing "" turns a Nothing global into an empty string before binding.
                 comm.Parameters.AddWithValue("@姓名", "" & Global_BirPaipan_Name)
@@ -802,6 +817,7 @@ Public Class Form_ZeriDetail
                 comm.ExecuteNonQuery()
 
             Next
+            trans.Commit()
             Main_Window.Label_Status.Text = "保存择日数据成功！ " & Now
             conn.Close()
             conn.ConnectionString = Nothing
@@ -812,6 +828,7 @@ Public Class Form_ZeriDetail
             Main_Window.Focus()
 
         Catch ex As Exception
+            conn.Close()
             MessageBox.Show("写入数据失败，请检查数据库是否有损坏！")
         End Try
         ' This runs whether or not the save succeeded.
@@ -834,6 +851,7 @@ Public Class Form_ZeriDetail
 
             ' It is reset before rebuilding, since each loaded row raises it by one.
             Global_Zeri_controlSX = 0
+            Dim savedZeriYesNo As Boolean = Setting_ZeriYesNo
 
             Try
                 Dim DBPath As String = ("D:\2工作\自媒体\1 八字命理\3 客户资料\择日书\Template\ZeriTempData.mdb")
@@ -851,8 +869,8 @@ Public Class Form_ZeriDetail
                 DA = New OleDbDataAdapter(comm)
                 DA.Fill(DS, "ZeriData")
                 ' Ordinals run one ahead of the INSERT column list, with 序号 at 1. Name, sex and
-                ' place come from the first row only. An empty table throws here, and the silent
-                ' catch leaves the screen cleared.
+                ' place come from the first row only. An empty table throws here, and the catch
+                ' reports it and leaves the screen cleared.
                 Dim name As String = DS.Tables("ZeriData").Rows(0).Item(2).ToString
                 Dim sexTable As String = DS.Tables("ZeriData").Rows(0).Item(3).ToString
                 Dim province As String = DS.Tables("ZeriData").Rows(0).Item(4).ToString
@@ -942,7 +960,8 @@ Public Class Form_ZeriDetail
                 DS.Dispose()
                 DS = Nothing
             Catch ex As Exception
-
+                Setting_ZeriYesNo = savedZeriYesNo
+                MessageBox.Show("调入数据失败：" & ex.Message)
             End Try
         End If
     End Sub
@@ -999,6 +1018,7 @@ Public Class Form_ZeriDetail
         '复制文件
         If CopyFile() = True Then
             Dim app As Word.Application = New Word.Application()
+            Try
             app.Visible = False
 
 
@@ -1126,7 +1146,7 @@ Public Class Form_ZeriDetail
                 ' The star list is hidden for the same reason: it must not cover the chart while
                 ' it is captured.
                 SubMain.Form_StarsList.Hide() '为了PICTUREBOX能够全部遮盖主面板
-                Plate_Simple_Frm.VerticalScroll.Value = Plate_Simple_Frm.HorizontalScroll.Maximum
+                Plate_Simple_Frm.VerticalScroll.Value = Plate_Simple_Frm.VerticalScroll.Maximum
                 Plate_Simple_Frm.PerformLayout()
                 Application.DoEvents()
                 Sleep(100)
@@ -1201,6 +1221,16 @@ Public Class Form_ZeriDetail
             app = Nothing
             doc = Nothing
             Clipboard.Clear()
+            Catch ex As Exception
+                MessageBox.Show("择日书写入失败：" & ex.Message)
+                app.Quit(Word.WdSaveOptions.wdDoNotSaveChanges)
+                app = Nothing
+                Me.Show()
+                Frm_Zeri.Show()
+            End Try
+        Else
+            Me.Show()
+            Frm_Zeri.Show()
         End If
     End Sub
     ''' <summary>

@@ -36,6 +36,11 @@ Public Class OleDbConnection
         End Using
     End Sub
 
+    ''' <summary>What the connection runs until Commit is undone if it closes first.</summary>
+    Public Function BeginTransaction() As OleDbTransaction
+        Return New OleDbTransaction With {.Inner = Inner.BeginTransaction()}
+    End Function
+
     Public Sub Close()
         If Inner IsNot Nothing Then Inner.Dispose()
         Inner = Nothing
@@ -43,6 +48,14 @@ Public Class OleDbConnection
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Close()
+    End Sub
+End Class
+
+Public Class OleDbTransaction
+    Friend Inner As SqliteTransaction
+
+    Public Sub Commit()
+        Inner.Commit()
     End Sub
 End Class
 
@@ -72,6 +85,7 @@ Public Class OleDbCommand
 
     Public Property CommandText As String
     Public Property Connection As OleDbConnection
+    Public Property Transaction As OleDbTransaction
     Public Property CommandType As CommandType = CommandType.Text
     Public ReadOnly Property Parameters As New OleDbParameterCollection
 
@@ -93,6 +107,7 @@ Public Class OleDbCommand
 
     Friend Function ToSqliteCommand() As SqliteCommand
         Dim cmd As New SqliteCommand(ToSqlite(CommandText), Connection.Inner)
+        If Transaction IsNot Nothing Then cmd.Transaction = Transaction.Inner
         For Each v In Parameters.Values
             cmd.Parameters.Add(New SqliteParameter With {.Value = v})
         Next

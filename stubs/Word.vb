@@ -12,6 +12,10 @@ Public Enum WdWindowState
     wdWindowStateMinimize = 2
 End Enum
 
+Public Enum WdSaveOptions
+    wdDoNotSaveChanges = 0
+End Enum
+
 Public Class Application
     Public Property Visible As Boolean
     Public Property Width As Integer
@@ -24,6 +28,11 @@ Public Class Application
 
     ''' <summary>Macros of the template are not run.</summary>
     Public Sub Run(MacroName As String, ParamArray args() As Object)
+    End Sub
+
+    ''' <summary>Drops the open document unsaved: its changes never reach the file.</summary>
+    Public Sub Quit(SaveChanges As WdSaveOptions)
+        ActiveDocument = Nothing
     End Sub
 End Class
 

@@ -101,6 +101,7 @@ Public Class ZeriTests
                  SubMain.Frm_ZeriDetail.Show()
                  KeepingMainWindow(Sub() SubMain.Frm_ZeriDetail.Button_WriteWord.PerformClick())
                  Assert.Contains("存在相同命书文件，请修改文件名", Messages)
+                 Assert.True(SubMain.Frm_ZeriDetail.Visible AndAlso SubMain.Frm_Zeri.Visible, "the windows stay hidden after the refused write")
              End Sub)
         Dim doc As String = File.ReadAllText(Root & "3 客户资料/择日书/" & wechat & "-择吉-BRIMETO-" & Now.ToString("yyyyMMdd") & "-A.doc")
         Assert.Contains("编号：" & wechat & "-择吉-BRIMETO-", doc)
