@@ -38,7 +38,14 @@ Public Class Frm_HistoryMenu
     End Sub
 
     Public Sub Historyshuchu()
+        Dim OldControls(Panel_HistoryMenu.Controls.Count - 1) As Control
+        Panel_HistoryMenu.Controls.CopyTo(OldControls, 0)
         Panel_HistoryMenu.Controls.Clear()
+        For Each OldCtl As Control In OldControls
+            Dim OldFont As Font = OldCtl.Font
+            OldCtl.Dispose()
+            If TypeOf OldCtl Is Label AndAlso OldFont IsNot Control.DefaultFont Then OldFont.Dispose()
+        Next
 
         Dim TextTemp As String
         Dim IndexTemp, Shuzusx, MenuSX As Integer
