@@ -128,7 +128,7 @@ Public Class Frm_Panduan
         Dim ItemName3 As String = "六" + Ri_TG + "日" + RiTG + "时总论："
         Dim ItemName4 As String = shizhu_rigan + "日" + RiTG + "时详论："
 
-        RichTextBox_Shizhucontent.Text = ItemName2 + vbLf + tmpstr(2) + vbCrLf + vbCrLf + ItemName3 + vbLf + tmpstr(3) + vbCrLf + vbCrLf + ItemName4 + vbLf + content + vbCrLf + vbCrLf + "《五言绝句·格局》：" & vbLf & tmpstr(10) + vbCrLf + vbCrLf + "《七言绝句》：" & vbVerticalTab & tmpstr(11) + vbCrLf + vbCrLf + "《西江月》：" & vbFormFeed & tmpstr(12) + vbCrLf + vbCrLf + "" + ChrW(&HE810) + " (来源于《三命通会》)" '内容写入文本框
+        RichTextBox_Shizhucontent.Text = ItemName2 + vbLf + tmpstr(2) + vbCrLf + vbCrLf + ItemName3 + vbLf + tmpstr(3) + vbCrLf + vbCrLf + ItemName4 + vbLf + content + vbCrLf + vbCrLf + "《五言绝句·格局》：" & vbLf & tmpstr(10) + vbCrLf + vbCrLf + "《七言绝句》：" & vbLf & tmpstr(11) + vbCrLf + vbCrLf + "《西江月》：" & vbLf & tmpstr(12) + vbCrLf + vbCrLf + "" + ChrW(&HE810) + " (来源于《三命通会》)" '内容写入文本框
 
         '根据日干 获得不同的文本
         Dim TmpStr2 As String = ""
@@ -239,14 +239,15 @@ Public Class Frm_Panduan
         tmpstr = Replace(tmpstr, "替", "")
         If (tmpstr.Length <> 4) And (tmpstr.Length <> 8) Then
             MessageBox.Show("只能选定年月日时四柱干支，或年月干支，选择的文字中只能为四个（年月）或八个干支（年月日时）。")
+            Exit Sub
         End If
 
-        If Global_ifChunGZPaipan = False Then
+        If tmpstr.Length = 4 AndAlso Global_ifChunGZPaipan = False Then
             ' The current chart's day and hour pillars are appended. A four-character
             ' year-and-month selection such as "甲子丙寅" therefore becomes a full eight-character
             ' chart.
             tmpstr = tmpstr + Global_BirPaipan_DayTG + Global_BirPaipan_DayDZ + Global_BirPaipan_TimeTG + Global_BirPaipan_TimeDZ
-        Else
+        ElseIf tmpstr.Length = 4 Then
             tmpstr = tmpstr + Global_ChunGZ_DayTG + Global_ChunGZ_DayDZ + Global_ChunGZ_TimeTG + Global_ChunGZ_TimeDZ
         End If
         ChungzPaipan_inputForm.Refresh_ChunGZ("《三命通会》", "男", tmpstr)
