@@ -558,8 +558,11 @@ err_:   MessageBox.Show("未正确读入数据库数据，请重新启动软件�
             olecnt.Open
             olecmd.Connection = olecnt
             olecmd.CommandText = "Select * From BaziSavedata"
+            olecmd.ExecuteReader().Close()
             olecmd.CommandText = "Select * From BaziSaveGZ"
+            olecmd.ExecuteReader().Close()
             olecmd.CommandText = "Select * From FenyeMode_DIY"
+            olecmd.ExecuteReader().Close()
             olecnt.Close
             olecnt.ConnectionString = Nothing
             olecmd.CommandText = Nothing

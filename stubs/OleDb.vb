@@ -120,6 +120,10 @@ Public Class OleDbCommand
         End Using
     End Function
 
+    Public Function ExecuteReader() As DbDataReader
+        Return ToSqliteCommand().ExecuteReader()
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
     End Sub
 End Class
