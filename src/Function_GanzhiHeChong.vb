@@ -38,10 +38,10 @@ Module Function_GanzhiHeChong
         Next
         ' The branch helpers end every entry with "，", so removing the last character drops the
         ' separator after the final listed relation.
-        If StartStr.Length > 0 Then
+        If StartStr.EndsWith("，") Then
             Return StartStr.Remove(StartStr.Length - 1, 1)
         Else
-            Return ""
+            Return StartStr
         End If
 DefErr:
         MessageBox.Show("干支合冲列表计算错误，请重装软件。如重装软件后还是有同样问题，请联系微信公众号demo_account反馈BUG")
