@@ -33,25 +33,25 @@ Module Function_Jinjiaotuifu
 
         ' Pairs are stored stem then branch, so InStr cannot match across a boundary, which would
         ' read branch then stem.
-        If InStr(jinshen_1, jntf) > 0 Then result = "时柱位于第一进神旬；"
-        If InStr(jinshen_2, jntf) > 0 Then result = "时柱位于第二进神旬；"
-        If InStr(jinshen_3, jntf) > 0 Then result = "时柱位于第三进神旬；"
-        If InStr(jinshen_4, jntf) > 0 Then result = "时柱位于第四进神旬；"
+        If InStr(jinshen_1, jntf) > 0 Then result = "日柱位于第一进神旬；"
+        If InStr(jinshen_2, jntf) > 0 Then result = "日柱位于第二进神旬；"
+        If InStr(jinshen_3, jntf) > 0 Then result = "日柱位于第三进神旬；"
+        If InStr(jinshen_4, jntf) > 0 Then result = "日柱位于第四进神旬；"
 
-        If jntf = "丙子" Then result = "时柱位于第一交神旬；"
-        If jntf = "辛卯" Then result = "时柱位于第二交神旬；"
-        If jntf = "丙午" Then result = "时柱位于第三交神旬；"
-        If jntf = "辛酉" Then result = "时柱位于第四交神旬；"
+        If jntf = "丙子" Then result = "日柱位于第一交神旬；"
+        If jntf = "辛卯" Then result = "日柱位于第二交神旬；"
+        If jntf = "丙午" Then result = "日柱位于第三交神旬；"
+        If jntf = "辛酉" Then result = "日柱位于第四交神旬；"
 
-        If jntf = "丁丑" Then result = "时柱位于第一退神旬；"
-        If jntf = "壬辰" Then result = "时柱位于第二退神旬；"
-        If jntf = "丁未" Then result = "时柱位于第三退神旬；"
-        If jntf = "壬戌" Then result = "时柱位于第四退神旬；"
+        If jntf = "丁丑" Then result = "日柱位于第一退神旬；"
+        If jntf = "壬辰" Then result = "日柱位于第二退神旬；"
+        If jntf = "丁未" Then result = "日柱位于第三退神旬；"
+        If jntf = "壬戌" Then result = "日柱位于第四退神旬；"
 
-        If jntf = "戊寅" Then result = "时柱位于第一伏神旬；"
-        If jntf = "癸巳" Then result = "时柱位于第二伏神旬；"
-        If jntf = "戊申" Then result = "时柱位于第三伏神旬；"
-        If jntf = "癸亥" Then result = "时柱位于第四伏神旬；"
+        If jntf = "戊寅" Then result = "日柱位于第一伏神旬；"
+        If jntf = "癸巳" Then result = "日柱位于第二伏神旬；"
+        If jntf = "戊申" Then result = "日柱位于第三伏神旬；"
+        If jntf = "癸亥" Then result = "日柱位于第四伏神旬；"
         Return result
     End Function
 
