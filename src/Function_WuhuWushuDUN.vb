@@ -40,7 +40,7 @@ Module Function_WuhuWushuDUN
         If SingleORlist = 0 Then Res.Add(res1)
         If SingleORlist = 1 Then
             For i As Integer = 0 To 11
-                Res.Add(TGchart.Substring(BaseTGindex + i, 1) & ((DZchart.Substring(i, 1))))
+                Res.Add(TGchart.Substring(BaseTGindex + i, 1) & ((DZchart.Substring((GZindex + i) Mod 12, 1))))
             Next
         End If
         Return Res
@@ -80,7 +80,7 @@ Module Function_WuhuWushuDUN
         If SingleORlist = 0 Then Res.Add(res1)
         If SingleORlist = 1 Then
             For i As Integer = 0 To 11
-                Res.Add(TGchart.Substring(BaseTGindex + i, 1) & (DZchart.Substring(i, 1)))
+                Res.Add(TGchart.Substring(BaseTGindex + i, 1) & (DZchart.Substring((GZindex + i) Mod 12, 1)))
             Next
         End If
         Return Res
