@@ -20,9 +20,11 @@ Public Class Geju_Detail
     Private Sub Geju_Detail_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Cancelling the close keeps the form and its loaded text alive, so it can be shown again
         ' instead of being rebuilt.
-        e.Cancel = True
-        Me.Visible = False
-        SubMain.Main_Window.Focus()
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Visible = False
+            SubMain.Main_Window.Focus()
+        End If
     End Sub
     Private Sub RichTextBox_Lorlavia_LinkClicked(sender As Object, e As LinkClickedEventArgs) Handles RichTextBox_Lorlavia.LinkClicked
         Process.Start(e.LinkText)
