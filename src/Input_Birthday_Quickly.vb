@@ -155,6 +155,7 @@ Public Class Input_Birthday_Quickly
         inputText = Replace(inputText, "时", ":")
         inputText = Replace(inputText, "点", ":")
         inputText = Replace(inputText, "半", "/30")
+        inputText = Replace(inputText, "午后", "/")
         inputText = Replace(inputText, "后", "/30")
         inputText = Replace(inputText, "多", "/30")
         inputText = Replace(inputText, "以后", "/30")
@@ -294,7 +295,7 @@ Public Class Input_Birthday_Quickly
                     End If
                 End If
             End If
-            If InStr(s, "润") > 0 Or InStr(s, "闰") > 0 Or InStr(s, "后一个月") > 0 Or InStr(s, "后月") > 0 Or InStr(s, "第二个月") > 0 Then
+            If InStr(s, "润") > 0 Or InStr(s, "闰") > 0 Or InStr(s, "后1个月") > 0 Or InStr(s, "后月") > 0 Or InStr(s, "第2个月") > 0 Then
                 inputText = nian & "/" & yue & "/" & ri & " " & mm & ":" & ssb & "闰"
             Else
                 inputText = nian & "/" & yue & "/" & ri & " " & mm & ":" & ssb

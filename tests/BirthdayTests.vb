@@ -58,6 +58,14 @@ Public Class BirthdayTests
                  SubMain.Form_Birthday_Quickly.Button_GL.PerformClick()
                  SubMain.PersonInfo_Frm.Button_Confirm.PerformClick()
                  Assert.Equal(#10/1/1985 10:20:00 AM#, Global_BirPaipan_GLBirthday)
+                 ' Typed text is read on Enter: 午后 keeps its hour, and 后一个月 marks the leap month.
+                 Dim enter As Reflection.MethodInfo = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                 SubMain.Form_Birthday_Quickly.TextBox_GL.Text = "1990年5月17日午后2点"
+                 enter.Invoke(SubMain.Form_Birthday_Quickly.TextBox_GL, {New KeyPressEventArgs(vbCr)})
+                 Assert.Equal("1990/5/17 14:0", SubMain.Form_Birthday_Quickly.TextBox_EX_GL.Text)
+                 SubMain.Form_Birthday_Quickly.TextBox_NL.Text = "1990年五月初三后一个月8点"
+                 enter.Invoke(SubMain.Form_Birthday_Quickly.TextBox_NL, {New KeyPressEventArgs(vbCr)})
+                 Assert.EndsWith("闰", SubMain.Form_Birthday_Quickly.TextBox_EX_NL.Text)
                  SubMain.Form_Birthday_Quickly.Hide()
              End Sub)
     End Sub
