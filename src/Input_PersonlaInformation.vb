@@ -148,7 +148,7 @@ Public Class Input_PersonlaInformation
         ' reports the last row.
         For RowIndex As Integer = 0 To RowsMax
             For ColumnIndex = 0 To ColumnMax
-                If LCase(DataGridView_Savedata.Rows(RowIndex).Cells(ColumnIndex).Value.ToString()) Like "*" & LCase(TextBox_Search.Text.ToString()) & "*" Then   '即已查询到
+                If CellMatchesSearch(DataGridView_Savedata.Rows(RowIndex).Cells(ColumnIndex).Value.ToString()) Then   '即已查询到
                     GoTo ContinueFunction
                 ElseIf RowIndex = RowsMax And ColumnIndex = ColumnMax Then '最后一行
                     MessageBox.Show("未查询到相关内容。", "查询提示")
@@ -167,10 +167,10 @@ ContinueFunction:
             For ColumnIndex = CurrentColumnSX To ColumnMax
                 If LCase(DataGridView_Savedata.Rows(RowIndex).Cells(ColumnIndex).Value.ToString()) Like "*" & LCase(TextBox_Search.Text.ToString()) & "*" Then  '即已查询到
                     DataGridView_Savedata.CurrentCell = DataGridView_Savedata.Rows(RowIndex).Cells(ColumnIndex)        '当前单元格
-                    ' Offset sums the widths of columns 0 to ColumnIndex, so it is the matched
-                    ' column's right edge. For example, widths 40, 20 and 10 give 70 for column 2.
+                    ' Offset sums the widths of the columns before ColumnIndex, so it is the matched
+                    ' column's left edge. For example, widths 40, 20 and 10 give 60 for column 2.
                     Dim Offset As Integer = 0
-                    For index_i = 0 To ColumnIndex
+                    For index_i = 0 To ColumnIndex - 1
                         Offset = Offset + DataGridView_Savedata.Columns(index_i).Width        '相对于内部屏幕的偏移量
                     Next
                     ' Columns before index 9 keep the view scrolled fully left. Only later columns
@@ -203,6 +203,14 @@ ContinueFunction:
             Next
         Next
     End Sub
+
+    Private Function CellMatchesSearch(CellText As String) As Boolean
+        Try
+            Return LCase(CellText) Like "*" & LCase(TextBox_Search.Text.ToString()) & "*"
+        Catch ex As ArgumentException
+            Return False
+        End Try
+    End Function
 
     Private Sub Button_Next_Click(sender As Object, e As EventArgs) Handles Button_Next.Click
         Search_Next()
