@@ -8,7 +8,8 @@ Partial Module Module_Geju
     Private Sub PianguanGe_Qimingcongsha()
         ' InStr only tests whether a branch appears somewhere in All_DZ; position and repeats are
         ' ignored. The ElseIf chain stops at the first match. A 甲 chart holding both 巳酉丑 and 申酉戌
-        ' takes only the first branch.
+        ' takes only the first branch. A match falls through to the naming and shared checks below;
+        ' only the Else exits.
         If (GejuPaipan_DayTG = "甲" Or GejuPaipan_DayTG = "乙") And (InStr(All_DZ, "巳") > 0 And InStr(All_DZ, "酉") > 0 And InStr(All_DZ, "丑") > 0) Then
             NotGJreson = NotGJreson & PDliuchong("酉", "将星")
             NotGJreson = NotGJreson & PDXiongkong("酉", "将星")
@@ -54,29 +55,31 @@ Partial Module Module_Geju
         ElseIf (GejuPaipan_DayTG = "戊" Or GejuPaipan_DayTG = "己") And (InStr(All_DZ, "寅") > 0 And InStr(All_DZ, "卯") > 0 And InStr(All_DZ, "辰") > 0) Then
             NotGJreson = NotGJreson & PDliuchong("卯", "将星")
             NotGJreson = NotGJreson & PDXiongkong("卯", "将星")
-            If InStr(All_DZ, "巳") > 0 Or InStr(All_DZ, "午") > 0 Or InStr(All_DZ, "戌") > 0 Or InStr(All_DZ, "丑") > 0 Then
+            If InStr(All_DZ, "巳") > 0 Or InStr(All_DZ, "午") > 0 Or InStr(All_DZ, "戌") > 0 Or InStr(All_DZ, "丑") > 0 Or InStr(All_DZ, "未") > 0 Then
                 NotGJreson = NotGJreson & "四柱地支有印星比肩帮扶 "
             End If
         ElseIf (GejuPaipan_DayTG = "壬" Or GejuPaipan_DayTG = "癸") And (InStr(All_DZ, "辰") > 0 And InStr(All_DZ, "戌") > 0 And InStr(All_DZ, "丑") > 0 And InStr(All_DZ, "未") > 0) Then
-            tempGJname = "偏官变格·弃命从杀"
-            If InStr(All_TGss, "正印") > 0 Or InStr(All_TGss, "枭神") > 0 Or InStr(All_TGss, "比肩") > 0 Or InStr(All_TGss, "劫财") > 0 Then
-                NotGJreson = NotGJreson & "四柱天干有印星比肩帮扶"
-            End If
-            If InStr(All_TGss, "食神") > 0 Or InStr(All_TGss, "伤官") > 0 Then
-                NotGJreson = NotGJreson & "四柱天干有食神伤官克制七杀"
-            End If
-            Dim chunzhang_zichu_result As String
-            ' The four growth-stage names are joined into one string, so a single InStr finds a
-            ' stage on any of the four branches.
-            chunzhang_zichu_result = ZhangSheng(GejuPaipan_DayTG, GejuPaipan_YearDZ) & ZhangSheng(GejuPaipan_DayTG, GejuPaipan_MonthDZ) & ZhangSheng(GejuPaipan_DayTG, GejuPaipan_DayDZ) & ZhangSheng(GejuPaipan_DayTG, GejuPaipan_TimeDZ)
-            If InStr(chunzhang_zichu_result, "帝旺") > 0 Or InStr(chunzhang_zichu_result, "临官") > 0 Or InStr(chunzhang_zichu_result, "长生") > 0 Or InStr(chunzhang_zichu_result, "冠带") > 0 Then
-                NotGJreson = NotGJreson & "命主在四柱地支并非无气，或身旺"
-            End If
-            ' Reasons are appended before GjPanduanshuchu runs, so they are already in NotGJreson
-            ' at that call.
-            NotGJreson = NotGJreson & PDtouganshishen()
-            Call GjPanduanshuchu()
+        Else
+            Exit Sub
         End If
+        tempGJname = "偏官变格·弃命从杀"
+        If InStr(All_TGss, "正印") > 0 Or InStr(All_TGss, "枭神") > 0 Or InStr(All_TGss, "比肩") > 0 Or InStr(All_TGss, "劫财") > 0 Then
+            NotGJreson = NotGJreson & "四柱天干有印星比肩帮扶"
+        End If
+        If InStr(All_TGss, "食神") > 0 Or InStr(All_TGss, "伤官") > 0 Then
+            NotGJreson = NotGJreson & "四柱天干有食神伤官克制七杀"
+        End If
+        Dim chunzhang_zichu_result As String
+        ' The four growth-stage names are joined into one string, so a single InStr finds a
+        ' stage on any of the four branches.
+        chunzhang_zichu_result = ZhangSheng(GejuPaipan_DayTG, GejuPaipan_YearDZ) & ZhangSheng(GejuPaipan_DayTG, GejuPaipan_MonthDZ) & ZhangSheng(GejuPaipan_DayTG, GejuPaipan_DayDZ) & ZhangSheng(GejuPaipan_DayTG, GejuPaipan_TimeDZ)
+        If InStr(chunzhang_zichu_result, "帝旺") > 0 Or InStr(chunzhang_zichu_result, "临官") > 0 Or InStr(chunzhang_zichu_result, "长生") > 0 Or InStr(chunzhang_zichu_result, "冠带") > 0 Then
+            NotGJreson = NotGJreson & "命主在四柱地支并非无气，或身旺"
+        End If
+        ' Reasons are appended before GjPanduanshuchu runs, so they are already in NotGJreson
+        ' at that call.
+        NotGJreson = NotGJreson & PDtouganshishen()
+        Call GjPanduanshuchu()
     End Sub
 
 #End Region
