@@ -143,11 +143,11 @@ Youcai:
         ElseIf (GejuPaipan_DayTG = "戊" Or GejuPaipan_DayTG = "己") And (InStr(All_DZ, "申") > 0 And InStr(All_DZ, "子") > 0 And InStr(All_DZ, "辰") > 0) Then
             NotGJreson = NotGJreson & PDliuchong("子", "财星")  '地支六冲
             NotGJreson = NotGJreson & PDXiongkong("子", "财星")  '地支空亡
-            If InStr(All_DZ, "辰") > 0 Or InStr(All_DZ, "戌") > 0 Or InStr(All_DZ, "丑") > 0 Or InStr(All_DZ, "未") > 0 Or InStr(All_DZ, "酉") > 0 Then NotGJreson = NotGJreson & "四柱地支有印星比肩帮扶 " '无印无比
+            If InStr(All_DZ, "巳") > 0 Or InStr(All_DZ, "午") > 0 Or InStr(All_DZ, "戌") > 0 Or InStr(All_DZ, "丑") > 0 Or InStr(All_DZ, "未") > 0 Then NotGJreson = NotGJreson & "四柱地支有印星比肩帮扶 " '无印无比
         ElseIf (GejuPaipan_DayTG = "戊" Or GejuPaipan_DayTG = "己") And (InStr(All_DZ, "亥") > 0 And InStr(All_DZ, "子") > 0 And InStr(All_DZ, "丑") > 0) Then
             NotGJreson = NotGJreson & PDliuchong("子", "财星")  '地支六冲
             NotGJreson = NotGJreson & PDXiongkong("子", "财星")  '地支空亡
-            If InStr(All_DZ, "辰") > 0 Or InStr(All_DZ, "戌") > 0 Or InStr(All_DZ, "未") > 0 Or InStr(All_DZ, "申") > 0 Or InStr(All_DZ, "酉") > 0 Then NotGJreson = NotGJreson & "四柱地支有印星比肩帮扶 " '无印无比
+            If InStr(All_DZ, "辰") > 0 Or InStr(All_DZ, "戌") > 0 Or InStr(All_DZ, "未") > 0 Or InStr(All_DZ, "巳") > 0 Or InStr(All_DZ, "午") > 0 Then NotGJreson = NotGJreson & "四柱地支有印星比肩帮扶 " '无印无比
         ElseIf (GejuPaipan_DayTG = "庚" Or GejuPaipan_DayTG = "辛") And (InStr(All_DZ, "亥") > 0 And InStr(All_DZ, "卯") > 0 And InStr(All_DZ, "未") > 0) Then
             NotGJreson = NotGJreson & PDliuchong("卯", "财星")  '地支六冲
             NotGJreson = NotGJreson & PDXiongkong("卯", "财星")  '地支空亡
