@@ -31,7 +31,7 @@ Partial Module Module_Geju
                 If InStr(All_DZ, "卯") > 0 Then
                     NotGJreson = NotGJreson & "地支有卯冲酉 "
                 End If
-            ElseIf (InStr(All_DZ, "巳") > 0 And InStr(All_DZ, "酉") > 0 And InStr(All_DZ, "丑") > 0) Then
+            ElseIf (InStr(All_DZ, "申") > 0 And InStr(All_DZ, "酉") > 0 And InStr(All_DZ, "戌") > 0) Then
                 If InStr(All_DZ, "巳") > 0 Or InStr(All_DZ, "午") > 0 Then
                     NotGJreson = NotGJreson & "地支有印星克制伤官之气 "
                 End If
@@ -229,7 +229,7 @@ Partial Module Module_Geju
             If InStr(All_TGss, "正官") > 0 Then NotGJreson = NotGJreson & "天干上有正官 "
             If InStr(All_TGss, "七杀") > 0 Then NotGJreson = NotGJreson & "天干上有七杀 "
             ' This counts 未 the same way: "未丑未子" splits into 3 pieces, which is two 未.
-            If All_DZ.Split("未"c).Length - 1 > 1 Then NotGJreson = NotGJreson & "地支未要多于一个 "
+            If All_DZ.Split("未"c).Length - 1 < 2 Then NotGJreson = NotGJreson & "地支未要多于一个 "
             If InStr(All_DZ, "午") > 0 Then NotGJreson = NotGJreson & "午羁绊未 "
             If InStr(All_DZ, "丑") > 0 Then NotGJreson = NotGJreson & "丑冲未 "
             If InStr(All_DZ, "亥") > 0 Then NotGJreson = NotGJreson & "亥字填实 "
