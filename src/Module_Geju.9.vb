@@ -202,7 +202,7 @@ Partial Module Module_Geju
             ' of 寅申巳亥 counts. The GoTo skips the Exit Sub, and the Exit Sub is reached only when
             ' no branch qualifies.
             If sheng(i) = "长生" And InStr("寅申巳亥", GJ_DZ(i)) > 0 Then
-                NotGJreson += Module_Geju_Chonghe.PDXiongkong(sheng(i), "阳干长生处")
+                NotGJreson += Module_Geju_Chonghe.PDXiongkong(GJ_DZ(i), "阳干长生处")
                 GoTo yinjieyangsheng_
             End If
 
