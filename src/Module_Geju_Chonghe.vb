@@ -450,13 +450,12 @@ Err_banhui1:
     Function GJ_Determine_DZ_RSgonghe(ByVal riDZ As String, ByVal shiDZ As String) As String
         On Error GoTo Err_RSgonghe
         GJ_Determine_DZ_RSgonghe = ""
-        ' A line matches only when the day branch is the first of its pair. Day 申 with hour 辰
-        ' gives 子, while day 辰 with hour 申 gives "". The pairs do not overlap, so at most one line
-        ' sets the result.
-        If (riDZ = "申" And shiDZ = "辰") Or (shiDZ = "辰" And riDZ = "申") Then GJ_Determine_DZ_RSgonghe = "子"
-        If (riDZ = "亥" And shiDZ = "未") Or (shiDZ = "未" And riDZ = "亥") Then GJ_Determine_DZ_RSgonghe = "卯"
-        If (riDZ = "寅" And shiDZ = "戌") Or (shiDZ = "戌" And riDZ = "寅") Then GJ_Determine_DZ_RSgonghe = "午"
-        If (riDZ = "巳" And shiDZ = "丑") Or (shiDZ = "丑" And riDZ = "巳") Then GJ_Determine_DZ_RSgonghe = "酉"
+        ' A line matches the pair in either order: day 申 with hour 辰 and day 辰 with hour 申 both
+        ' give 子. The pairs do not overlap, so at most one line sets the result.
+        If (riDZ = "申" And shiDZ = "辰") Or (riDZ = "辰" And shiDZ = "申") Then GJ_Determine_DZ_RSgonghe = "子"
+        If (riDZ = "亥" And shiDZ = "未") Or (riDZ = "未" And shiDZ = "亥") Then GJ_Determine_DZ_RSgonghe = "卯"
+        If (riDZ = "寅" And shiDZ = "戌") Or (riDZ = "戌" And shiDZ = "寅") Then GJ_Determine_DZ_RSgonghe = "午"
+        If (riDZ = "巳" And shiDZ = "丑") Or (riDZ = "丑" And shiDZ = "巳") Then GJ_Determine_DZ_RSgonghe = "酉"
         Exit Function
 Err_RSgonghe:
         MessageBox.Show("地支相拱计算错误，请重装软件。如重装软件后还是有同样问题，请联系微信公众号sample0000反馈BUG")
@@ -467,12 +466,12 @@ Err_RSgonghe:
     Function GJ_Determine_DZ_RSgonghui(ByVal riDZ As String, ByVal shiDZ As String) As String
         On Error GoTo Err_RSgonghui
         GJ_Determine_DZ_RSgonghui = ""
-        ' Same order rule as GJ_Determine_DZ_RSgonghe. The result is the middle of the seasonal
+        ' Either order, as in GJ_Determine_DZ_RSgonghe. The result is the middle of the seasonal
         ' group whose outer two branches sit on day and hour.
-        If (riDZ = "亥" And shiDZ = "丑") Or (shiDZ = "丑" And riDZ = "亥") Then GJ_Determine_DZ_RSgonghui = "子"
-        If (riDZ = "寅" And shiDZ = "辰") Or (shiDZ = "辰" And riDZ = "寅") Then GJ_Determine_DZ_RSgonghui = "卯"
-        If (riDZ = "巳" And shiDZ = "未") Or (shiDZ = "未" And riDZ = "巳") Then GJ_Determine_DZ_RSgonghui = "午"
-        If (riDZ = "申" And shiDZ = "戌") Or (shiDZ = "戌" And riDZ = "申") Then GJ_Determine_DZ_RSgonghui = "酉"
+        If (riDZ = "亥" And shiDZ = "丑") Or (riDZ = "丑" And shiDZ = "亥") Then GJ_Determine_DZ_RSgonghui = "子"
+        If (riDZ = "寅" And shiDZ = "辰") Or (riDZ = "辰" And shiDZ = "寅") Then GJ_Determine_DZ_RSgonghui = "卯"
+        If (riDZ = "巳" And shiDZ = "未") Or (riDZ = "未" And shiDZ = "巳") Then GJ_Determine_DZ_RSgonghui = "午"
+        If (riDZ = "申" And shiDZ = "戌") Or (riDZ = "戌" And shiDZ = "申") Then GJ_Determine_DZ_RSgonghui = "酉"
         Exit Function
 Err_RSgonghui:
         MessageBox.Show("地支相拱计算错误，请重装软件。如重装软件后还是有同样问题，请联系微信公众号sample0000反馈BUG")
@@ -481,22 +480,22 @@ Err_RSgonghui:
     Function GJ_Determine_DZ_RSgonghe1(ByVal riDZ As String, ByVal shiDZ As String) As String
         On Error GoTo Err_RSgonghe1
         GJ_Determine_DZ_RSgonghe1 = ""
-        ' A day and hour branch two steps apart, day first, yield the branch between them; for
+        ' A day and hour branch two steps apart, in either order, yield the branch between them; for
         ' example, day 子 with hour 寅 gives 丑. The last two lines wrap round the twelve, so 戌 with
         ' 子 gives 亥. Where a pair also appears in GJ_Determine_DZ_RSgonghui, such as 寅/辰, both
         ' give the same branch.
-        If (riDZ = "子" And shiDZ = "寅") Or (shiDZ = "寅" And riDZ = "子") Then GJ_Determine_DZ_RSgonghe1 = "丑"
-        If (riDZ = "丑" And shiDZ = "卯") Or (shiDZ = "卯" And riDZ = "丑") Then GJ_Determine_DZ_RSgonghe1 = "寅"
-        If (riDZ = "寅" And shiDZ = "辰") Or (shiDZ = "辰" And riDZ = "寅") Then GJ_Determine_DZ_RSgonghe1 = "卯"
-        If (riDZ = "卯" And shiDZ = "巳") Or (shiDZ = "巳" And riDZ = "卯") Then GJ_Determine_DZ_RSgonghe1 = "辰"
-        If (riDZ = "辰" And shiDZ = "午") Or (shiDZ = "午" And riDZ = "辰") Then GJ_Determine_DZ_RSgonghe1 = "巳"
-        If (riDZ = "巳" And shiDZ = "未") Or (shiDZ = "未" And riDZ = "巳") Then GJ_Determine_DZ_RSgonghe1 = "午"
-        If (riDZ = "午" And shiDZ = "申") Or (shiDZ = "申" And riDZ = "午") Then GJ_Determine_DZ_RSgonghe1 = "未"
-        If (riDZ = "未" And shiDZ = "酉") Or (shiDZ = "酉" And riDZ = "未") Then GJ_Determine_DZ_RSgonghe1 = "申"
-        If (riDZ = "申" And shiDZ = "戌") Or (shiDZ = "戌" And riDZ = "申") Then GJ_Determine_DZ_RSgonghe1 = "酉"
-        If (riDZ = "酉" And shiDZ = "亥") Or (shiDZ = "亥" And riDZ = "酉") Then GJ_Determine_DZ_RSgonghe1 = "戌"
-        If (riDZ = "戌" And shiDZ = "子") Or (shiDZ = "子" And riDZ = "戌") Then GJ_Determine_DZ_RSgonghe1 = "亥"
-        If (riDZ = "亥" And shiDZ = "丑") Or (shiDZ = "丑" And riDZ = "亥") Then GJ_Determine_DZ_RSgonghe1 = "子"
+        If (riDZ = "子" And shiDZ = "寅") Or (riDZ = "寅" And shiDZ = "子") Then GJ_Determine_DZ_RSgonghe1 = "丑"
+        If (riDZ = "丑" And shiDZ = "卯") Or (riDZ = "卯" And shiDZ = "丑") Then GJ_Determine_DZ_RSgonghe1 = "寅"
+        If (riDZ = "寅" And shiDZ = "辰") Or (riDZ = "辰" And shiDZ = "寅") Then GJ_Determine_DZ_RSgonghe1 = "卯"
+        If (riDZ = "卯" And shiDZ = "巳") Or (riDZ = "巳" And shiDZ = "卯") Then GJ_Determine_DZ_RSgonghe1 = "辰"
+        If (riDZ = "辰" And shiDZ = "午") Or (riDZ = "午" And shiDZ = "辰") Then GJ_Determine_DZ_RSgonghe1 = "巳"
+        If (riDZ = "巳" And shiDZ = "未") Or (riDZ = "未" And shiDZ = "巳") Then GJ_Determine_DZ_RSgonghe1 = "午"
+        If (riDZ = "午" And shiDZ = "申") Or (riDZ = "申" And shiDZ = "午") Then GJ_Determine_DZ_RSgonghe1 = "未"
+        If (riDZ = "未" And shiDZ = "酉") Or (riDZ = "酉" And shiDZ = "未") Then GJ_Determine_DZ_RSgonghe1 = "申"
+        If (riDZ = "申" And shiDZ = "戌") Or (riDZ = "戌" And shiDZ = "申") Then GJ_Determine_DZ_RSgonghe1 = "酉"
+        If (riDZ = "酉" And shiDZ = "亥") Or (riDZ = "亥" And shiDZ = "酉") Then GJ_Determine_DZ_RSgonghe1 = "戌"
+        If (riDZ = "戌" And shiDZ = "子") Or (riDZ = "子" And shiDZ = "戌") Then GJ_Determine_DZ_RSgonghe1 = "亥"
+        If (riDZ = "亥" And shiDZ = "丑") Or (riDZ = "丑" And shiDZ = "亥") Then GJ_Determine_DZ_RSgonghe1 = "子"
         Exit Function
 Err_RSgonghe1:
         MessageBox.Show("地支相拱计算错误，请重装软件。如重装软件后还是有同样问题，请联系微信公众号sample0000反馈BUG")
@@ -763,10 +762,10 @@ Err_wuhe:
 
     Function LiangDZzongduan(ByVal DZ1 As String, ByVal DZ2 As String) As Boolean
         LiangDZzongduan = False
-        If GJ_Determine_DZ_liuchong(DZ1) = DZ2 Or GJ_Determine_DZ_liuchong(DZ2) = DZ1 Then LiangDZzongduan = False
-        If GJ_Determine_DZ_liuhai(DZ1) = DZ2 Or GJ_Determine_DZ_liuhai(DZ2) = DZ1 Then LiangDZzongduan = False
-        If GJ_Determine_DZ_liupo(DZ1) = DZ2 Or GJ_Determine_DZ_liupo(DZ2) = DZ1 Then LiangDZzongduan = False
-        If GJ_Determine_DZ_xiangxing(DZ1) = DZ2 Or GJ_Determine_DZ_xiangxing(DZ2) = DZ1 Then LiangDZzongduan = False
+        If GJ_Determine_DZ_liuchong(DZ1) = DZ2 Or GJ_Determine_DZ_liuchong(DZ2) = DZ1 Then LiangDZzongduan = True
+        If GJ_Determine_DZ_liuhai(DZ1) = DZ2 Or GJ_Determine_DZ_liuhai(DZ2) = DZ1 Then LiangDZzongduan = True
+        If GJ_Determine_DZ_liupo(DZ1) = DZ2 Or GJ_Determine_DZ_liupo(DZ2) = DZ1 Then LiangDZzongduan = True
+        If GJ_Determine_DZ_xiangxing(DZ1) = DZ2 Or GJ_Determine_DZ_xiangxing(DZ2) = DZ1 Then LiangDZzongduan = True
     End Function
     Function PDliuchong_RemoveBetweenDayTime(ByVal SizhuGZ As String, ByVal DZ As String, ByVal DZname As String) As String
         PDliuchong_RemoveBetweenDayTime = ""
