@@ -49,6 +49,9 @@ error_handle:
         ' Every 己 becomes 巳 here, real stems included; stem slots are restored below.
         If InStr(txt, "己") > 0 Then txt = Replace(txt, "己", "巳") ' 处理己、巳字兼用的问题
         If InStr(txt, "葵") > 0 Then txt = Replace(txt, "葵", "癸") ' 处理误写的癸字
+        If InStr(txt, "戊") > 0 Then txt = Replace(txt, "戊", "戌")
+        If InStr(txt, "戍") > 0 Then txt = Replace(txt, "戍", "戌")
+        If InStr(txt, "成") > 0 Then txt = Replace(txt, "成", "戌")
         ' 不在这些文字里的一定是错字
         Dim Texbox_txt As String = "甲乙丙丁戊己庚辛壬癸子丑寅卯辰巳午未申酉戌亥"
         Dim i As Integer
@@ -71,9 +74,6 @@ error_handle:
         day_zhi = txt.Substring(5, 1) '日支
         hour_gan = txt.Substring(6, 1) '时干
         hour_zhi = txt.Substring(7, 1) '时支
-        If InStr(txt, "戊") > 0 Then txt = Replace(txt, "戊", "戌")
-        If InStr(txt, "戍") > 0 Then txt = Replace(txt, "戍", "戌")
-        If InStr(txt, "成") > 0 Then txt = Replace(txt, "成", "戌")
         ' Stems sit at positions 0, 2, 4 and 6, so 巳 there is turned back into 己. For example, "甲子
         ' 丙寅 己巳 庚午" becomes "甲子丙寅巳巳庚午" above and "甲子丙寅己巳庚午" here.
         If year_gan = "巳" Then year_gan = "己"
