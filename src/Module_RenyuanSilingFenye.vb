@@ -89,7 +89,8 @@ Module Module_RenyuanSilingFenye
                     FeyenTime = FeyenTime + RangeNENG(thirdfor, i)
                 Next
                 If Global_BirPaipan_STBirthday >= _JieqiTimes(thirdfor) And
-                        Global_BirPaipan_STBirthday < DateAdd("s", FeyenTime, _JieqiTimes(thirdfor)) Then
+                        Global_BirPaipan_STBirthday < DateAdd("s", FeyenTime, _JieqiTimes(thirdfor)) And
+                        Global_BirPaipan_STBirthday < _JieqiTimes(thirdfor + 1) Then
                     Result = "命主出生日期" & WxBlock(thirdfor, fourfor2) & "用事"
                     Renyuansilingfenye = WxBlock(thirdfor, fourfor2)
                     CalculateFirst = thirdfor
@@ -123,7 +124,7 @@ toend:
         Next
         ' Drops the trailing "，" and ends the text with "。". This needs at least one segment in
         ' the chosen row. For Sanming row 3 the text is "艮土用事5日，丙火用事5日，甲木用事20日。".
-        OutputAll = OutputAll.Substring(0, OutputAll.Length - 1) & "。"
+        If OutputAll.Length > 0 Then OutputAll = OutputAll.Substring(0, OutputAll.Length - 1) & "。"
 
         If Setting_RenYuanfenyeMode = 1 Then
             OutputAll = LieshiBanis(CalculateFirst) & OutputAll & vbCrLf & vbCrLf & "来自《三命通会》"
@@ -337,6 +338,7 @@ toend:
     End Sub
 
     Public Sub readDIYdata()
+        Dim connection As New OleDb.OleDbConnection
         Try
             Dim DataRoad As String
             Dim WScriptObj = My.Computer
@@ -345,7 +347,6 @@ toend:
             DataRoad = WScriptObj.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\"
             DataRoad = DataRoad & "SaveData.mdb"
 
-            Dim connection As New OleDb.OleDbConnection
             Dim Command As New OleDb.OleDbCommand
             Dim adapter As New OleDb.OleDbDataAdapter
             Dim DS As New DataSet()
@@ -404,6 +405,7 @@ toend:
             Command = Nothing
             connection = Nothing
         Catch ex As Exception
+            If connection IsNot Nothing Then connection.Dispose()
             MessageBox.Show("调入原定义数据失败，如再次启动程序后仍然有错，请检查数据库！")
         End Try
     End Sub
@@ -412,9 +414,9 @@ toend:
 
     Function ChangeToSecond(Input_Time As Date, input_Tianshu As Integer) As Double
         If input_Tianshu > 0 Then
-            ChangeToSecond = input_Tianshu * 8640
+            ChangeToSecond = input_Tianshu * 86400
         Else
-            Dim Second As Long = Input_Time.Day * 8640 + Input_Time.Hour * 360 + Input_Time.Minute * 60 + Input_Time.Second
+            Dim Second As Long = Input_Time.Day * 86400 + Input_Time.Hour * 3600 + Input_Time.Minute * 60 + Input_Time.Second
             ChangeToSecond = Second
         End If
     End Function
