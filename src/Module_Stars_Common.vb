@@ -877,7 +877,7 @@ Module Module_Stars_Common
             ' Entries are a stem followed by two branches, and both branches must appear. For
             ' example, 甲 needs 子 and 午.
             p = InStr(taiji, nianriTG) : taiji2 = Mid(taiji, p + 1, 1) : taiji3 = Mid(taiji, p + 2, 1)
-            If InStr(zhi, taiji2) > 0 And InStr(zhi, taiji3) > 0 Then
+            If nianriTG <> "" And InStr(zhi, taiji2) > 0 And InStr(zhi, taiji3) > 0 Then
                 nianGZ = "太极贵人"
             ElseIf nianriTG = "戊" Or nianriTG = "己" Then
                 For i = 1 To 4
