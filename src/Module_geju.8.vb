@@ -216,17 +216,17 @@ label_last:
         Dim ZL As String
         ' The stem pairs are tested in order and the first match picks ZL. Later pairs are not
         ' checked even if they also match.
-        If InStr(All_TG, "丁") > 0 And InStr(All_TG, "庚") > 0 And InStr(All_DZ, "未") > 0 Then
+        If InStr(All_TG, "丁") > 0 And InStr(All_TG, "庚") > 0 Then
             ZL = "未"
-        ElseIf InStr(All_TG, "己") > 0 And InStr(All_TG, "庚") > 0 And InStr(All_DZ, "未") > 0 Then
+        ElseIf InStr(All_TG, "己") > 0 And InStr(All_TG, "庚") > 0 Then
             ZL = "未"
-        ElseIf InStr(All_TG, "丙") > 0 And InStr(All_TG, "乙") > 0 And InStr(All_DZ, "辰") > 0 Then
+        ElseIf InStr(All_TG, "丙") > 0 And InStr(All_TG, "乙") > 0 Then
             ZL = "辰"
-        ElseIf InStr(All_TG, "戊") > 0 And InStr(All_TG, "乙") > 0 And InStr(All_DZ, "辰") > 0 Then
+        ElseIf InStr(All_TG, "戊") > 0 And InStr(All_TG, "乙") > 0 Then
             ZL = "辰"
-        ElseIf InStr(All_TG, "甲") > 0 And InStr(All_TG, "癸") > 0 And InStr(All_DZ, "丑") > 0 Then
+        ElseIf InStr(All_TG, "甲") > 0 And InStr(All_TG, "癸") > 0 Then
             ZL = "丑"
-        ElseIf InStr(All_TG, "辛") > 0 And InStr(All_TG, "壬") > 0 And InStr(All_DZ, "戌") > 0 Then
+        ElseIf InStr(All_TG, "辛") > 0 And InStr(All_TG, "壬") > 0 Then
             ZL = "戌"
         Else
             GoTo l05
