@@ -78,7 +78,11 @@ Module Mould_BirPaipan
         dbcmd_BaziSavedata_Key.CommandText = "Select TOP 1 *  From BaziSavedata order by id desc"   '读取最近保存的一条记录
         Dim OleDbDataAdapter_GuojiaChengshi As System.Data.OleDb.OleDbDataAdapter
         OleDbDataAdapter_GuojiaChengshi = New System.Data.OleDb.OleDbDataAdapter(dbcmd_BaziSavedata_Key)
-        OleDbDataAdapter_GuojiaChengshi.Fill(dbdst_BaziSavedata_Key, "BaziSavedata")
+        Try
+            OleDbDataAdapter_GuojiaChengshi.Fill(dbdst_BaziSavedata_Key, "BaziSavedata")
+        Finally
+            dbcon_BaziSavedata_Key.Close()   '放弃与数据库的连接
+        End Try
         Dim Input_Main_Name As String
         Input_Main_Name = dbdst_BaziSavedata_Key.Tables(0).Rows(0).Item(1).ToString   '输入数据库的记录到mingzhu_main
         Dim Input_Main_Sex As String
