@@ -209,6 +209,8 @@ Public Class Plate_FlowYears
         Font_Bold = Nothing
         FontBrush.Dispose()
         FontBrush = Nothing
+        p.Dispose()
+        pt.Dispose()
 
     End Sub
 
