@@ -242,7 +242,9 @@ Public Class Plate_FormXiaoyun
 
         ' The stem row band is filled before the column dividers are drawn, so those lines stay
         ' visible on top of the grey.
-        g.FillRectangle(New SolidBrush(Color.Gainsboro), Frame_Col(3), Frame_Row(3), (Frame_Col(13) - Frame_Col(3)), (Frame_Row(4) - Frame_Row(3)))
+        Using bandBrush As New SolidBrush(Color.Gainsboro)
+            g.FillRectangle(bandBrush, Frame_Col(3), Frame_Row(3), (Frame_Col(13) - Frame_Col(3)), (Frame_Row(4) - Frame_Row(3)))
+        End Using
 
         ' 小运/年龄行
         g.DrawRectangle(p1, Frame_Col(3), Frame_Row(0), (Frame_Col(13) - Frame_Col(3)), (Frame_Row(1) - Frame_Row(0)))
@@ -656,6 +658,10 @@ Public Class Plate_FormXiaoyun
 
         dkGray.Dispose()
         dkGray = Nothing
+        p1.Dispose()
+        p1 = Nothing
+        pGray.Dispose()
+        pGray = Nothing
 
     End Sub
 
