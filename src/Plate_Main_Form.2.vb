@@ -51,11 +51,11 @@ Partial Public Class Plate_Main_Form
         Panel_Main.Height = Me.PanelH * UT
 
         ' Center the panel when it is narrower than the form. Example: form width 1000 and panel
-        ' 800 give a 100 offset from the form's Left. Otherwise it starts at the form's Left.
+        ' 800 give a 100 offset from the form's left edge. Otherwise it starts at the left edge.
         If Me.Panel_Main.Width < Me.Width Then
-            Me.Panel_Main.Left = Me.Left + Me.Width / 2 - Me.Panel_Main.Width / 2
+            Me.Panel_Main.Left = Me.Width / 2 - Me.Panel_Main.Width / 2
         Else
-            Me.Panel_Main.Left = Me.Left
+            Me.Panel_Main.Left = 0
         End If
 
         Me.PictureBox_ZhangshengVisible.Visible = False
