@@ -93,7 +93,10 @@ Partial Public Class Plate_Main_Form
 
         Dim Right_box As New Pen(Color.RoyalBlue, 1)
         pic_graphics_g.DrawLine(Right_box, New Point(0, 0), New Point(pic_width, 0))
-        pic_graphics_g.FillRectangle(New SolidBrush(Color.Gainsboro), i, Vline_row(4), j - i, Vline_row(5) - Vline_row(4))
+        Right_box.Dispose()
+        Using Fill_Brush As New SolidBrush(Color.Gainsboro)
+            pic_graphics_g.FillRectangle(Fill_Brush, i, Vline_row(4), j - i, Vline_row(5) - Vline_row(4))
+        End Using
 
         For k = 1 To 4
             pic_graphics_g.DrawLine(Vline_Pen, New Point(i, Vline_row(6 + k - 1)), New Point(j, Vline_row(6 + k - 1)))
@@ -352,6 +355,9 @@ Partial Public Class Plate_Main_Form
 
             ' Opening the taiyuan panel forces the collapsed layout, with the flag set to False
             ' and heights set to 382*UT.
+            If Global_Zhangsheng_DropTable = True Then
+                Drop_liuNYRS_ZhangshengPaipan()
+            End If
             Global_Zhangsheng_DropTable = False
             PictureBox_SelectedDayun.Height = 382 * UT
             PictureBox_SelectedLiunian.Height = 382 * UT
