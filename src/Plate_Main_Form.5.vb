@@ -438,8 +438,8 @@ Partial Public Class Plate_Main_Form
         DizhiArr(5) = LiuriGZ.Substring(1, 1)
 
 
-        Dim myWriteArr(5), myWriteArr2(5) As String
-        Dim mydata(5), mydata2(5) As Integer
+        Dim myWriteArr(14), myWriteArr2(14) As String
+        Dim mydata(14), mydata2(14) As Integer
         Dim x, y, k, i As Integer
         k = 0
 
@@ -492,7 +492,7 @@ Partial Public Class Plate_Main_Form
         DescribeXK5 = ""
         DescribeXK6 = ""
 
-        For i = 0 To 5
+        For i = 0 To 14
             ' Pairs fill the arrays from index 0 without gaps, so the first empty slot ends the
             ' list.
             If myWriteArr(i) = Nothing Then Exit For
