@@ -101,13 +101,13 @@ Partial Public Class Plate_Main_Form
         Panel_Main.Width = PanelW * UT
         Panel_Main.Height = PanelH * UT
         Call DrawPicture_MainPlate()
-        If Panel_Main.Width < Width Then Panel_Main.Left = Left + Width / 2 - Panel_Main.Width / 2 Else Panel_Main.Left = Left
+        If Panel_Main.Width < Width Then Panel_Main.Left = Width / 2 - Panel_Main.Width / 2 Else Panel_Main.Left = 0
         SendMessage(Handle, WM_SETREDRAW, 1, "")
     End Sub
 
     Private Sub ToolStripMenuItem_Birthday_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_Birthday.Click
         PersonInfo_Frm.Top = (Plate_Main_Frm.Height - PersonInfo_Frm.Height) / 2
-        PersonInfo_Frm.Left = (Plate_Main_Frm.Left + PersonInfo_Frm.Width) / 2
+        PersonInfo_Frm.Left = Plate_Main_Frm.Left + (Plate_Main_Frm.Width - PersonInfo_Frm.Width) / 2
         ' The birthday window and the ganzhi input window are kept mutually exclusive.
         If ChungzPaipan_inputForm.Visible = False Then
             PersonInfo_Frm.Show()
@@ -385,13 +385,14 @@ jump:
             e.Handled = False
         Else
             e.Handled = True
-            Exit Sub
+            GoTo jump
         End If
         If e.KeyChar = Chr(Keys.Enter) Then ComboxEenterKeyStaus = True Else ComboxEenterKeyStaus = False
         Dim CBX As ComboBox = CType(sender, ComboBox)
         If Not (e.KeyChar = Chr(Keys.Left) Or e.KeyChar = Chr(Keys.Up) Or e.KeyChar = Chr(Keys.Right) Or e.KeyChar = Chr(Keys.Down) Or e.KeyChar = Chr(Keys.Enter)) Then
             ComboBox_Format_Kepress(CBX, e)
         End If
+jump:
         AddHandler ComboBox_Yun.SelectedIndexChanged, AddressOf ComboBox_Yun_SelectedIndexChanged
         AddHandler ComboBox_Liunian.SelectedIndexChanged, AddressOf ComboBox_GL_SelectedIndexChanged
         AddHandler ComboBox_Liuyue.SelectedIndexChanged, AddressOf ComboBox_GL_SelectedIndexChanged
@@ -410,6 +411,7 @@ jump:
             RemoveHandler ComboBox_Liuri.SelectedIndexChanged, AddressOf ComboBox_GL_SelectedIndexChanged
             RemoveHandler ComboBox_Liushi.SelectedIndexChanged, AddressOf ComboBox_GL_SelectedIndexChanged
             RemoveHandler ComboBox_Yun.SelectedIndexChanged, AddressOf ComboBox_Yun_SelectedIndexChanged
+            Try
             If (CBX.Name = "ComboBox_Liunian") Or (CBX.Name = "ComboBox_Liuyue") Then
                 ' iError is the day limit returned for the chosen year and month. A larger day
                 ' value is lowered to it, so a limit of 28 turns day 31 into 28 before the month
@@ -419,11 +421,13 @@ jump:
                 Detect_GL_Month_days_ForPaipan(CInt(ComboBox_Liunian.Text), CInt(ComboBox_Liuyue.Text))
             End If
             Call LiuNYRS_paipan_Change(CBX.Name)
+            Finally
             AddHandler ComboBox_Yun.SelectedIndexChanged, AddressOf ComboBox_Yun_SelectedIndexChanged
             AddHandler ComboBox_Liunian.SelectedIndexChanged, AddressOf ComboBox_GL_SelectedIndexChanged
             AddHandler ComboBox_Liuyue.SelectedIndexChanged, AddressOf ComboBox_GL_SelectedIndexChanged
             AddHandler ComboBox_Liuri.SelectedIndexChanged, AddressOf ComboBox_GL_SelectedIndexChanged
             AddHandler ComboBox_Liushi.SelectedIndexChanged, AddressOf ComboBox_GL_SelectedIndexChanged
+            End Try
         End If
         KeyTypeNumber = False
         DXyunSelectChangeStatus = False
