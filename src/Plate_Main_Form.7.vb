@@ -16,6 +16,7 @@ Partial Public Class Plate_Main_Form
         RemoveHandler ComboBox_Liushi.SelectedIndexChanged, AddressOf ComboBox_GL_SelectedIndexChanged
         RemoveHandler ComboBox_Yun.SelectedIndexChanged, AddressOf ComboBox_Yun_SelectedIndexChanged
 
+        Try
         Dim formatComboxBox As ComboBox = sender, value As String
         value = formatComboxBox.Text
         Dim inputFailed As Boolean = False
@@ -243,6 +244,7 @@ Partial Public Class Plate_Main_Form
                 LiuNYRS_paipan_Change(formatComboxBox.Name)
             End If
         End If
+        Finally
 
         AddHandler ComboBox_Yun.SelectedIndexChanged, AddressOf ComboBox_Yun_SelectedIndexChanged
         AddHandler ComboBox_Liunian.SelectedIndexChanged, AddressOf ComboBox_GL_SelectedIndexChanged
@@ -250,6 +252,7 @@ Partial Public Class Plate_Main_Form
         AddHandler ComboBox_Liuri.SelectedIndexChanged, AddressOf ComboBox_GL_SelectedIndexChanged
         AddHandler ComboBox_Liushi.SelectedIndexChanged, AddressOf ComboBox_GL_SelectedIndexChanged
 
+        End Try
     End Sub
     Private Sub ComboBox_Input_KeyDown(sender As Object, e As KeyEventArgs) Handles ComboBox_Liunian.KeyDown, ComboBox_Liuyue.KeyDown, ComboBox_Liuri.KeyDown, ComboBox_Liushi.KeyDown
 
@@ -473,7 +476,7 @@ Partial Public Class Plate_Main_Form
                 ComboBox_Liunian.Text = nowdatayun_year.ToString
                 ComboBox_Liuyue.Text = Global_BirPaipan_QiyunShijian.Month.ToString
                 ComboBox_Liuri.Text = "1"
-                Detect_GL_Month_days_ForPaipan(Global_BirPaipan_QiyunShijian.Year, Global_BirPaipan_QiyunShijian.Month)
+                Detect_GL_Month_days_ForPaipan(nowdatayun_year, Global_BirPaipan_QiyunShijian.Month)
                 ComboBox_Liuri.Text = Global_BirPaipan_QiyunShijian.Day.ToString
                 ComboBox_Liushi.Text = Global_BirPaipan_QiyunShijian.Hour.ToString
                 Label_selDayun.Text = nowdatayun_year.ToString
