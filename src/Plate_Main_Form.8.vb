@@ -49,10 +49,10 @@ Partial Public Class Plate_Main_Form
                     For i = 0 To CS_Num Step 1
                         ComboBox_Yun.Items.Add(Global_BirPaipan_XiaoyunGZ(i) & "|" & "小")
                     Next
+                    For z = 0 To 9
+                        ComboBox_Yun.Items.Add(Global_BirPaipan_DayunGZ(z))
+                    Next
                 End If
-                For z = 0 To 9
-                    ComboBox_Yun.Items.Add(Global_BirPaipan_DayunGZ(z))
-                Next
             Else
                 For z = 0 To 9
                     ComboBox_Yun.Items.Add(Global_ChunGZ_DayunGZ(z))
