@@ -40,6 +40,7 @@ Public Class Save_PersonalData
         Dim BDsource As String = StrPath '路径
 
         Dim mycon As New System.Data.OleDb.OleDbConnection
+        Dim cmd As System.Data.OleDb.OleDbCommand = Nothing
 
         Dim Bremark As String = TextBox_Remark.Text
         Try
@@ -49,7 +50,7 @@ Public Class Save_PersonalData
             ' OLE DB binds ? placeholders by position, not by name, so the AddWithValue calls must
             ' stay in the same order as this column list.
             Dim sql As String = "INSERT INTO BaziSavedata(客户姓名,性别,省,市,县,输入经度,公历生日,是否真太阳时排盘,是否使用经度,八字,排盘日期,备注)VALUES(?,?,?,?,?,?,?,?,?,?,?,?)"
-            Dim cmd As New System.Data.OleDb.OleDbCommand(sql, mycon)
+            cmd = New System.Data.OleDb.OleDbCommand(sql, mycon)
             ' A string left as Nothing is saved as empty text.
             cmd.Parameters.AddWithValue("@p1", If(Global_BirPaipan_Name, ""))
             cmd.Parameters.AddWithValue("@p2", If(Global_BirPaipan_Sex, ""))
@@ -75,6 +76,8 @@ Public Class Save_PersonalData
             Hide()
             Main_Window.Focus()
         Catch ex As Exception
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If mycon IsNot Nothing Then mycon.Dispose()
             MessageBox.Show("写入数据失败，请检查数据库是否有损坏！")
         End Try
         App_GCcollect() '回收内存
