@@ -3,10 +3,12 @@ Namespace telneria
 Public Class StarsDetail
 
     Private Sub StarsDetail_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' Cancelling keeps this instance for reuse; it is only hidden.
-        e.Cancel = True
-        Me.Hide()
-        Main_Window.Focus()
+        ' Cancelling a user close keeps this instance for reuse; it is only hidden.
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+            Main_Window.Focus()
+        End If
     End Sub
 
     Private Sub StarsDetail_MouseMove(sender As Object, e As EventArgs) Handles Me.MouseMove
