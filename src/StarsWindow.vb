@@ -11,11 +11,12 @@ Public Class StarsWindow
        ByVal wParam As Integer, ByVal lParam As String) As Integer
 
     ''' <summary>
-    ''' The close is cancelled and the window hidden, so the instance and its text survive until the
+    ''' A close by the user is cancelled and the window hidden, so the instance and its text survive until the
     ''' main window shows it again.
     ''' </summary>
     Private Sub StarsWindow_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         On Error Resume Next
+        If e.CloseReason <> System.Windows.Forms.CloseReason.UserClosing Then Exit Sub
         e.Cancel = True
         Me.Hide()
         Main_Window.Focus()
@@ -310,6 +311,9 @@ L0:
         myFont1 = Nothing
         myFont2.Dispose()
         myFont2 = Nothing
+        myBrush.Dispose()
+        whiteBrush.Dispose()
+        format.Dispose()
         Erase xPoint
         Erase yPoint
     End Sub
