@@ -336,9 +336,12 @@ Module SubMain
             Dim request As Net.HttpWebRequest = Net.WebRequest.Create(New System.Uri(updateUrl))
             request.Method = "GET"
             ' No Timeout is set, so the HttpWebRequest default applies while the splash waits.
-            Dim response As Net.HttpWebResponse = request.GetResponse()
-            request.KeepAlive = False
-            Global_newVersion = New StreamReader(response.GetResponseStream, Encoding.Default).ReadToEnd
+            Using response As Net.HttpWebResponse = request.GetResponse()
+                request.KeepAlive = False
+                Using reader As New StreamReader(response.GetResponseStream, Encoding.Default)
+                    Global_newVersion = reader.ReadToEnd
+                End Using
+            End Using
             ' This is an exact string comparison. Any difference in the response text, including
             ' trailing whitespace or a line break, is treated as a new version.
             If Global_newVersion = Global_Version Then
