@@ -2,9 +2,11 @@ Namespace telneria
 Public Class Update_Form
     Private Sub Plate_Main_Form_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Hidden rather than closed so the same instance can be shown again.
-        e.Cancel = True
-        Me.Hide()
-        Call SubMain.Main_Window.Focus()
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+            Call SubMain.Main_Window.Focus()
+        End If
     End Sub
 
     Private Sub Update_Form_Load(sender As Object, e As EventArgs) Handles Me.Load
