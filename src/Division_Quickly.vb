@@ -20,6 +20,7 @@ Public Class Division_Quickly
     End Sub
 
     Private Sub Division_Quickly_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         '若要隐藏窗体，不要执行窗口关闭时的操作
         e.Cancel = True
         Me.Hide()

@@ -2,6 +2,7 @@ Namespace telneria
 Public Class Form_Paipan_GZ
 
     Private Sub Form_InputGZ_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         ' Cancelling the close and hiding instead keeps this instance alive, so its entries
         ' survive until it is shown again.
         e.Cancel = True

@@ -5,6 +5,7 @@ Public Class Form_SaveGZ
     ''' earlier is still there on the next save.
     ''' </summary>
     Private Sub Form_SaveGZ_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         e.Cancel = True
         Me.Hide()
         Main_Window.Focus()

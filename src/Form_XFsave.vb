@@ -10,6 +10,7 @@ Public Class Form_XFsave
     ''' refreshed each time the form becomes visible, so they match the globals that Save reads.
     ''' </summary>
     Private Sub Form_XFsave_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         e.Cancel = True
         Me.Hide()
         Main_Window.Focus()

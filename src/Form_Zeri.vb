@@ -19,6 +19,7 @@ Public Class Form_Zeri
     End Sub
 
     Private Sub Form_Zeri_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         ' Closing is cancelled and the form hidden, so this instance and its candidate buttons
         ' survive; reopening shows the same list, and Load does not reset the count again.
         e.Cancel = True

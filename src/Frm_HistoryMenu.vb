@@ -9,6 +9,7 @@ Public Class Frm_HistoryMenu
         Width = SubMain.Main_Window.Button_Birthday.Left + SubMain.Main_Window.Button_Birthday.Width - SubMain.Main_Window.Button_Back.Left
     End Sub
     Private Sub Frm_HistoryMenu_Closing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         On Error Resume Next
         ' Closing is cancelled and the form hidden, so the one instance in
         ' SubMain.Form_HistoryMenu can be shown again.

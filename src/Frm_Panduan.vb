@@ -19,6 +19,7 @@ Public Class Frm_Panduan
 
     '关闭窗体时
     Private Sub Form_Panduan_Closing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
 
         ' The close is cancelled and the form only hidden, so the same instance keeps its state
         ' and can be refreshed and shown again.

@@ -10,7 +10,8 @@ Public Class Frm_Renyuansiling_FloatWin
     End Sub
 
     Private Sub Frm_Renyuansiling_FloatWin_Closing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing is always cancelled, so the window stays open.
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
+        ' A user close is always cancelled, so the window stays open.
         e.Cancel = True
         Main_Window.Focus()
     End Sub

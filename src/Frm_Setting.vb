@@ -13,6 +13,7 @@ Public Class Frm_Setting
     ''' filled lists and dialogs.
     ''' </summary>
     Private Sub Frm_Setting_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         e.Cancel = True
         Me.Hide()
         Main_Window.Focus()

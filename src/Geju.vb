@@ -12,6 +12,7 @@ Public Class Geju
     End Sub
 
     Private Sub Geju_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         '只改变可见性，防止窗体被销毁
         e.Cancel = True
         Me.Hide()

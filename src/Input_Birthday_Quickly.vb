@@ -479,6 +479,7 @@ L0:
 
 
     Private Sub Input_Birthday_Quickly_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         ' Closing only hides the form, so the same instance and its text remain for the next use.
         e.Cancel = True
         Me.Hide()

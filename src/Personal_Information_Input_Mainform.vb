@@ -29,6 +29,7 @@ Public Class Personal_Information_Input_Mainform
     End Sub
 
     Private Sub Personal_Information_Input_Mainform_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         '隐藏窗体，保留输入内容
         e.Cancel = True
         Hide()

@@ -10,6 +10,7 @@ Public Class Plate_FlowYears
     Private PanelH As Integer = 252
 
     Private Sub Plate_FlowYears_Closing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
 
         ' Closing only hides the window, so the same instance is kept and redrawn later.
         e.Cancel = True

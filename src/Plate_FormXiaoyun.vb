@@ -8,6 +8,7 @@ Public Class Plate_FormXiaoyun
     ''' survive and Paint_Xiaoyun can redraw it later.
     ''' </summary>
     Private Sub Plate_FormXiaoyun_Closing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         ' 关闭按钮时，不执行真正关闭，改为隐藏窗体
         e.Cancel = True
         Me.Hide()

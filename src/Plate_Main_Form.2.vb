@@ -7,6 +7,7 @@ Partial Public Class Plate_Main_Form
     ''' of needing a new form.
     ''' </summary>
     Private Sub Plate_Main_Form_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         e.Cancel = True
         Me.Hide()
     End Sub

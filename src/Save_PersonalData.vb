@@ -2,6 +2,7 @@ Option Explicit On
 Namespace telneria
 Public Class Save_PersonalData
     Private Sub Save_PersonalData_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         ' Closing only hides the form, so the same instance and its remark text are reused the
         ' next time it is shown.
         e.Cancel = True

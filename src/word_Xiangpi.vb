@@ -19,6 +19,7 @@ Public Class word_Xiangpi
     ''' showing only, so the labels keep the values read then.
     ''' </summary>
     Private Sub word_Xiangpi_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
         e.Cancel = True
         Me.Hide()
         Main_Window.Focus()
