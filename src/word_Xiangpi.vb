@@ -44,12 +44,13 @@ Public Class word_Xiangpi
         Me.Hide()
         '对word文件进行写入**********************************************************************************************
         NewFile = CopyFile()
-        ' When CopyFile fails it has already shown a message, and nothing else is done.
+        ' When CopyFile fails it has already shown a message, and the window is shown again.
         If NewFile = True Then
             Dim wordApplication As Microsoft.Office.Interop.Word.Application
             Dim worddocument As Microsoft.Office.Interop.Word.Document
             ' Word runs hidden until all text and pictures are in place.
             wordApplication = New Microsoft.Office.Interop.Word.Application
+            Try
             wordApplication.Visible = False
             worddocument = wordApplication.Documents.Open(TargetFile)
             '文件名部分生成
@@ -586,8 +587,15 @@ Public Class word_Xiangpi
 
             ' Removes the last captured image from the clipboard.
             Clipboard.Clear()
+            Catch ex As Exception
+                MessageBox.Show("命书写入失败：" & ex.Message)
+                wordApplication.Quit(Microsoft.Office.Interop.Word.WdSaveOptions.wdDoNotSaveChanges)
+                wordApplication = Nothing
+                Me.Show()
+            End Try
 
-
+        Else
+            Me.Show()
         End If
 
     End Sub

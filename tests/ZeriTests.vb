@@ -126,6 +126,7 @@ Public Class ZeriTests
                  xp.Show()
                  KeepingMainWindow(Sub() xp.Button_Write.PerformClick())
                  Assert.Contains("存在相同命书文件，请修改文件名", Messages)
+                 Assert.True(xp.Visible, "the window stays hidden after the refused write")
              End Sub)
         Dim doc As String = File.ReadAllText(Root & "3 客户资料/命书/" & number & "-BRIMETO-" & Now.ToString("yyyyMMdd") & "A-A.doc")
         Assert.Contains("编号：" & number & "-BRIMETO-", doc)
