@@ -64,6 +64,20 @@ Public Class AnalysisTests
                  Assert.Contains("丙丁日主", SubMain.Form_Geju_Detail.RichTextBox_Lorlavia.Text)
                  Assert.Equal("√", SubMain.Form_Geju_Detail.Label_Dagui.Text)
                  SubMain.Form_Geju_Detail.Hide()
+
+                 ' A 从杀 chart names its pattern and keeps its reasons to itself; 夹禄, 羊击猪蛇, 阴借阳生,
+                 ' 从财 and 伤官生财 each by its own rule.
+                 For Each chartAndPattern In {({"己巳癸酉乙丑丁亥", "疑似入：岁德扶财格" & vbCrLf & "西风独醉判断：入格"}),
+                         ({"己巳癸酉乙丑丁亥", "疑似入：偏官变格·弃命从杀" & vbCrLf & "西风独醉判断：不入格"}),
+                         ({"乙未癸未辛未丙申", "疑似入：夹禄格·夹禄窠" & vbCrLf & "西风独醉判断：入格"}),
+                         ({"乙卯己卯辛未庚寅", "疑似入：羊击猪蛇格" & vbCrLf & "西风独醉判断：不入格，原因是：地支未要多于一个 "}),
+                         ({"己亥丙寅乙丑丙子", "疑似入：阴借阳生格" & vbCrLf & "西风独醉判断：不入格，原因是：阳干长生处坐空 "}),
+                         ({"庚申庚辰己亥甲子", "疑似入：财星变格·弃命从财" & vbCrLf & "西风独醉判断：不入格，原因是：伤官见官 "}),
+                         ({"甲戌壬申己酉甲戌", "疑似入：食伤变格·伤官生财" & vbCrLf & "西风独醉判断：入格"})}
+                     CastPillars(chartAndPattern(0))
+                     SubMain.Form_Geju.Button_SearchGeju.PerformClick()
+                     Assert.Contains(chartAndPattern(1), Patterns(True) & "|" & Patterns(False))
+                 Next
                  SubMain.Form_Geju.Hide()
              End Sub)
     End Sub
@@ -188,6 +202,11 @@ Public Class AnalysisTests
                  frm.SaveFileDialog_MDB.FileName = backup
                  Raise(frm.SaveFileDialog_MDB, "OnFileOk", New ComponentModel.CancelEventArgs())
                  Assert.Equal(File.ReadAllBytes(live), File.ReadAllBytes(backup))
+                 Dim noTables As String = Path.Combine(Path.GetTempPath(), "i6-notables.mdb")
+                 File.WriteAllBytes(noTables, {})
+                 frm.OpenFileDialog_Restore.FileName = noTables
+                 Raise(frm.OpenFileDialog_Restore, "OnFileOk", New ComponentModel.CancelEventArgs())
+                 Assert.Equal(File.ReadAllBytes(backup), File.ReadAllBytes(live))
                  frm.OpenFileDialog_Restore.FileName = backup
                  Raise(frm.OpenFileDialog_Restore, "OnFileOk", New ComponentModel.CancelEventArgs())
                  frm.Button_Reset.PerformClick()
@@ -197,6 +216,7 @@ Public Class AnalysisTests
         SyncLock TestProgram.Messages
             Assert.Contains("数据文件备份完成！", TestProgram.Messages)
             Assert.Contains("导入数据文件成功！", TestProgram.Messages)
+            Assert.Contains(TestProgram.Messages, Function(m) m.StartsWith("文件结构错误"))
             Assert.Contains("数据文件重置完成。", TestProgram.Messages)
         End SyncLock
     End Sub
@@ -218,6 +238,10 @@ Public Class AnalysisTests
                  Assert.Contains("禄神", f.YgzM.Text)
                  Assert.DoesNotContain("天乙贵人", f.YgzT.Text)
                  Assert.Contains("天乙贵人", f.DgzY.Text)
+                 ' 太极贵人 goes by the year and day stems: 丙 needs 酉 or 亥, which 子 and 午 are not.
+                 f.Stars_Paipan("丙子甲午丙午甲午", "丁", "卯", "庚", "午")
+                 Assert.DoesNotContain("太极贵人", f.TeShu.Text)
+                 f.Stars_Paipan("甲子丙寅己丑丙寅", "丁", "卯", "庚", "午")
                  f.YgzD.SelectionStart = f.YgzD.Text.IndexOf("天乙贵人") + 1
                  Raise(f.YgzD, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
                  Assert.True(SubMain.Form_StarsDetail.Visible)
@@ -246,6 +270,13 @@ Public Class AnalysisTests
                      Assert.Equal("己巳日断", .Label_RizhuTitle.Text)
                      Assert.Equal("日干土生寅月断", .Label_RGWXtitle.Text)
                      Assert.NotEqual("", .RichTextBox_RizhuContent.Text.Split({vbCrLf}, StringSplitOptions.None)(0))
+                     Assert.DoesNotContain(vbVerticalTab, .RichTextBox_Shizhucontent.Text)
+                     ' A selected eight-character chart is cast as it stands.
+                     .RichTextBox_Shizhucontent.Text = "乙丑 戊寅 庚午 丙子"
+                     .RichTextBox_Shizhucontent.SelectAll()
+                     .Button_Paipan.Visible = True
+                     .Button_Paipan.PerformClick()
+                     Assert.Equal("乙丑戊寅庚午丙子", Global_ChunGZ_AllsizhuGZ)
                      .Close()
                  End With
              End Sub)
@@ -271,6 +302,10 @@ Public Class AnalysisTests
                  SubMain.Form_Xiaoyun.Close()
                  Assert.Contains("命主出生日期庚金用事", SubMain.Form_Renyuansiling_FloatWin.Label_RYSLshow.Text)
                  Assert.Contains("来自《三命通会》", SubMain.Form_Renyuansiling_FloatWin.Label_RYSLshow.Text)
+                 ' Four hours after 立春 (2024-02-04 16:27) the day lies in 寅月, not in the last part of 丑月.
+                 Dim afterJie As New Date(2024, 2, 4, 20, 0, 0)
+                 Birthday_PaiPan_All("测试", "男", afterJie, afterJie, False, "", {"广东省", "深圳市", "南山区", "113.92"}, False)
+                 Assert.Contains("命主出生日期艮土用事", SubMain.Form_Renyuansiling_FloatWin.Label_RYSLshow.Text)
              End Sub)
     End Sub
 End Class

@@ -118,6 +118,10 @@ Public Class BirthdayTests
                  Assert.Equal("丁卯", Global_ChunGZ_DayunGZ(0))
                  Assert.Equal("辛酉", Global_ChunGZ_XiaoyunGZ(0))
                  Assert.True(History_ChunSizhuPaipan(9))
+                 ' A branch typed as a look-alike character (成 for 戌) is read as that branch.
+                 SubMain.ChungzPaipan_inputForm.Refresh_ChunGZ("王五", "男", "甲成丙寅己巳庚午")
+                 SubMain.ChungzPaipan_inputForm.Button_Confirm.PerformClick()
+                 Assert.Equal("甲戌丙寅己巳庚午", Global_ChunGZ_AllsizhuGZ)
                  SubMain.ChungzPaipan_inputForm.Hide()
              End Sub)
     End Sub
