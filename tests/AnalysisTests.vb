@@ -3,7 +3,7 @@ Imports System.Reflection
 
 Namespace telneria.Tests
 ''' <summary>
-''' Jobs 15 to 23, 28 and 30: the analysis windows reached from the main plate's menu and the main
+''' The analysis windows reached from the main plate's menu and the main
 ''' window, and the settings window, on the running program.
 ''' </summary>
 Public Class AnalysisTests
@@ -29,7 +29,7 @@ Public Class AnalysisTests
     End Function
 
     ''' <summary>
-    ''' Jobs 18 and 19, and the rule 日禄归时 / 青云得路: an hour branch at the day stem's 临官 with no
+    ''' Patterns and their detail, and the rule 日禄归时 / 青云得路: an hour branch at the day stem's 临官 with no
     ''' officer anywhere fits both; an officer on a stem leaves only a suspected 日禄归时格.
     ''' </summary>
     <Fact>
@@ -56,7 +56,7 @@ Public Class AnalysisTests
                  SubMain.Form_Geju.Button_SearchGeju.PerformClick()
                  Assert.Contains("疑似入：炎上格" & vbCrLf & "西风独醉判断：不入格，原因是：天干上有七杀 ", Patterns(False))
 
-                 ' Job 19: a click on a pattern opens its detail.
+                 ' A click on a pattern opens its detail.
                  Dim label As Label = PatternLabels(SubMain.Form_Geju.Panel_yisiRuge).First(Function(l) l.Text.StartsWith("疑似入：炎上格"))
                  Raise(label, "OnClick", EventArgs.Empty)
                  Assert.True(SubMain.Form_Geju_Detail.Visible)
@@ -83,7 +83,7 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>
-    ''' Jobs 21 and 22: the float window's button opens the 人元司令 window; 修改 fills the custom table
+    ''' The float window's button opens the 人元司令 window; 修改 fills the custom table
     ''' from FenyeMode_DIY, 保存 writes the edited table and switches to the custom mode; the menu
     ''' item hides and shows the float window.
     ''' </summary>
@@ -133,7 +133,7 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>
-    ''' Jobs 23 and 30: the main window's buttons open the 干支合冲 and business windows. A closed
+    ''' The main window's buttons open the 干支合冲 and business windows. A closed
     ''' 干支合冲 window stops no cast; the reopened one lists the pillars' stem combinations and
     ''' branch relations, none left from the chart before, and those the chosen luck and flow year
     ''' bring in.
@@ -169,7 +169,7 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>
-    ''' Job 28: options are written to Xfbz.exe.config and read back at the next start; backup,
+    ''' Options are written to Xfbz.exe.config and read back at the next start; backup,
     ''' restore and reset copy SaveData.mdb.
     ''' </summary>
     <Fact>
@@ -221,7 +221,7 @@ Public Class AnalysisTests
         End SyncLock
     End Sub
     ''' <summary>
-    ''' Job 15 and the star lookups: year 甲 finds 天乙贵人 on the 丑 day branch and 驿马/禄神 on the
+    ''' The stars window and its lookups: year 甲 finds 天乙贵人 on the 丑 day branch and 驿马/禄神 on the
     ''' 寅 branches, day 己 finds 天乙贵人 on the 子 year branch, and no star lands where its branch is
     ''' absent; a click on a star shows its detail.
     ''' </summary>
@@ -253,7 +253,7 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>
-    ''' Job 20 and its keys: day 己巳, hour 甲子, month 寅 give 六己日甲子时断 (with the 己巳 detail),
+    ''' 简断 and its keys: day 己巳, hour 甲子, month 寅 give 六己日甲子时断 (with the 己巳 detail),
     ''' 寅月戊己日断, 己巳日断 and 日干土生寅月断.
     ''' </summary>
     <Fact>
@@ -283,7 +283,7 @@ Public Class AnalysisTests
     End Sub
 
     ''' <summary>
-    ''' Jobs 16, 17 and 21 on a birthday chart (1990-05-17 13:30, 男): the flow-years and 小运 plates
+    ''' On a birthday chart (1990-05-17 13:30, 男): the flow-years and 小运 plates
     ''' open from the menu with their pictures, and the float window names the 人元司令 of the day
     ''' (巳月 day 11 in the 三命通会 table: 庚金).
     ''' </summary>

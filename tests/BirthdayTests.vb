@@ -1,6 +1,6 @@
 Namespace telneria.Tests
 ''' <summary>
-''' Jobs 2 to 6 and 11 through the running program: birthday chart, quick input, place search, true
+''' Through the running program: birthday chart, quick input, place search, true
 ''' solar time, pillars chart, history and back; then the lunar leap-month conversion and the
 ''' 大运/小运 rules they rest on (direction, the 小运 method of the settings, the yearly 立春 list).
 ''' </summary>
@@ -17,7 +17,7 @@ Public Class BirthdayTests
     End Sub
 
     <Fact>
-    Public Sub Job2_BirthdayChart_FromMainWindowButton()
+    Public Sub BirthdayChart_FromMainWindowButton()
         OnUI(Sub()
                  SubMain.Main_Window.Button_Birthday.PerformClick()
                  Assert.True(SubMain.PersonInfo_Frm.Visible)
@@ -42,7 +42,7 @@ Public Class BirthdayTests
     End Sub
 
     <Fact>
-    Public Sub Job3_QuickInput_FillsTheDateOnly()
+    Public Sub QuickInput_FillsTheDateOnly()
         OnUI(Sub()
                  Cast("赵六", "女", #1/2/2000 3:04:00 AM#, Shenzhen(), False, False)
                  SubMain.Plate_Main_Frm.ToolStripMenuItem_Birthday_Inputquickly.PerformClick()
@@ -71,7 +71,7 @@ Public Class BirthdayTests
     End Sub
 
     <Fact>
-    Public Sub Job4_PlaceSearch_FillsThePlaceAndItsLongitude()
+    Public Sub PlaceSearch_FillsThePlaceAndItsLongitude()
         OnUI(Sub()
                  SubMain.PersonInfo_Frm.Refresh_BirthdayWin_Auto("Quickly输入Au12bbCD_Division", "", Now, 0, 0, 0, 0, 0, {"", "", "", "1"}, False, False, False, False)
                  SubMain.PersonInfo_Frm.Show()
@@ -87,7 +87,7 @@ Public Class BirthdayTests
     End Sub
 
     <Fact>
-    Public Sub Job5_TrueSolarTime_ShiftsByLongitudeAndEquationOfTime()
+    Public Sub TrueSolarTime_ShiftsByLongitudeAndEquationOfTime()
         OnUI(Sub()
                  Dim gl As Date = #5/15/1990 8:30:00 AM#
                  Dim diff As Integer = (From r In mdbDataSet_AppRun.Tables("TrueSolarTime_Diff").Rows.Cast(Of DataRow)() Where r(1).ToString = "5/15" Select CInt(r(2))).Single()
@@ -108,7 +108,7 @@ Public Class BirthdayTests
     End Sub
 
     <Fact>
-    Public Sub Job6_PillarsChart_CastsLuckFromThePillars()
+    Public Sub PillarsChart_CastsLuckFromThePillars()
         OnUI(Sub()
                  SubMain.PersonInfo_Frm.Hide()
                  SubMain.Plate_Main_Frm.ToolStripMenuItem_GanZhi.PerformClick()
@@ -127,7 +127,7 @@ Public Class BirthdayTests
     End Sub
 
     <Fact>
-    Public Sub Job11_HistoryAndBack_RecastEarlierCharts()
+    Public Sub HistoryAndBack_RecastEarlierCharts()
         OnUI(Sub()
                  Cast("甲", "男", #1/1/1980 12:00:00 PM#, {"", "", "", "100"}, False, True)
                  Cast("乙", "女", #6/6/1995 6:06:00 AM#, Shenzhen(), False, False)

@@ -1,6 +1,6 @@
 Namespace telneria.Tests
 ''' <summary>
-''' Issue 3, item 4: the reference data of AppRunData.mdb serves every key the program's own code
+''' The reference data of AppRunData.mdb serves every key the program's own code
 ''' builds from a chart.
 ''' </summary>
 Public Class DataTests

@@ -1,6 +1,6 @@
 Namespace telneria.Tests
 ''' <summary>
-''' Jobs 12, 13, 14 and 31: the main plate, its luck and flow selectors, the simple plate and the
+''' The main plate, its luck and flow selectors, the simple plate and the
 ''' copyright item, on a pillars chart cast through Form_Paipan_GZ.
 ''' </summary>
 Public Class PlateTests

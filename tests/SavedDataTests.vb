@@ -1,6 +1,6 @@
 Namespace telneria.Tests
 ''' <summary>
-''' Jobs 7 to 10: saving, listing, searching, loading and deleting birthday and pillars data in
+''' Saving, listing, searching, loading and deleting birthday and pillars data in
 ''' SaveData.mdb (and the start from the newest saved row),
 ''' through the program's forms over the OleDb stand-in.
 ''' </summary>

@@ -1,6 +1,6 @@
 Namespace telneria.Tests
 ''' <summary>
-''' Job 1: Sub main runs the splash steps, creates the forms, casts the first chart and opens the
+''' Sub main runs the splash steps, creates the forms, casts the first chart and opens the
 ''' main window with the two plates on its tabs.
 ''' </summary>
 Public Class StartTests
@@ -16,7 +16,7 @@ Public Class StartTests
     End Sub
 
     ''' <summary>
-    ''' Job 29: the update check asks the address of the tests' App.config, where this test serves a
+    ''' The update check asks the address of the tests' App.config, where this test serves a
     ''' version text: the same version keeps the item and its click says so, another version turns
     ''' it red, and with no server it is disabled.
     ''' </summary>

@@ -4,7 +4,7 @@ Imports Mono.Data.Sqlite
 
 Namespace telneria.Tests
 ''' <summary>
-''' Jobs 24 to 27: the devuser buttons of the main plate (Ctrl+Shift+Alt+S) - date selection, its
+''' The devuser buttons of the main plate (Ctrl+Shift+Alt+S) - date selection, its
 ''' detail table with ZeriTempData.mdb and the 择日书, the 详批 document, the customer record. The
 ''' D:\2工作\... folders lie below the working folder (the test output), as the build lays them.
 ''' </summary>
