@@ -15,7 +15,7 @@ Public Class Division_Quickly
     ''' <summary>
     ''' Runs on mouse move, despite its name.
     ''' </summary>
-    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles Me.MouseMove
+    Private Sub Form_MouseMove(sender As Object, e As EventArgs) Handles Me.MouseMove
         SubMain.Main_Window.Label_Status.Text = "出生地快速输入窗口！"
     End Sub
 

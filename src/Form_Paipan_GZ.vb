@@ -32,7 +32,7 @@ Public Class Form_Paipan_GZ
     ''' <summary>
     ''' It runs on every mouse move over the form, not on activation.
     ''' </summary>
-    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles Me.MouseMove
+    Private Sub Form_MouseMove(sender As Object, e As EventArgs) Handles Me.MouseMove
         SubMain.Main_Window.Label_Status.Text = "干支排盘输入主界面。"
     End Sub
     ''' <summary>

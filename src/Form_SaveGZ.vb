@@ -19,7 +19,7 @@ Public Class Form_SaveGZ
     ''' Runs on every mouse move over the form, so the status line is reset each time the pointer
     ''' passes over it.
     ''' </summary>
-    Private Sub Form_Activated(sender As Object, e As System.EventArgs) Handles MyBase.MouseMove
+    Private Sub Form_MouseMove(sender As Object, e As System.EventArgs) Handles MyBase.MouseMove
         Main_Window.Label_Status.Text = "保存干支排盘数据。"
     End Sub
 

@@ -22,7 +22,7 @@ Public Class Frm_HistoryMenu
     ''' <summary>
     ''' Runs on every mouse move over the form, not on activation.
     ''' </summary>
-    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles Me.MouseMove
+    Private Sub Form_MouseMove(sender As Object, e As EventArgs) Handles Me.MouseMove
         SubMain.Main_Window.Label_Status.Text = "历史排盘数据，点击调入排盘。"
     End Sub
 

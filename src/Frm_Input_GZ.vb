@@ -16,7 +16,7 @@ Public Class Frm_Input_GZ
     ''' <summary>
     ''' Runs on every mouse move over the form, not on activation.
     ''' </summary>
-    Private Sub Form_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseMove   '设置排盘说明
+    Private Sub Form_MouseMove(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseMove   '设置排盘说明
         SubMain.Main_Window.Label_Status.Text = "调入干支排盘数据。"
     End Sub
 

@@ -34,7 +34,7 @@ Public Class Frm_Panduan
     End Sub
 
     '当状态
-    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles Me.MouseMove
+    Private Sub Form_MouseMove(sender As Object, e As EventArgs) Handles Me.MouseMove
 
         Main_Window.Label_Status.Text = "通过日时等信息简断八字（来源于《三命通会》）。"
 

@@ -19,7 +19,7 @@ Public Class Frm_Renyuansiling_FloatWin
     ''' <summary>
     ''' This runs on mouse moves over the form itself, not on activation.
     ''' </summary>
-    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles MyBase.MouseMove
+    Private Sub Form_MouseMove(sender As Object, e As EventArgs) Handles MyBase.MouseMove
         Main_Window.Label_Status.Text = "当前排盘日期人元司令分野数据。"
     End Sub
 

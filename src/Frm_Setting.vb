@@ -20,10 +20,10 @@ Public Class Frm_Setting
     End Sub
 
     ''' <summary>
-    ''' Despite the name this handles MouseMove, so the status text is set only while the pointer is
-    ''' over the form's own surface, not over its child controls.
+    ''' The status text is set only while the pointer is over the form's own surface, not over its
+    ''' child controls.
     ''' </summary>
-    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles Me.MouseMove
+    Private Sub Form_MouseMove(sender As Object, e As EventArgs) Handles Me.MouseMove
         Main_Window.Label_Status.Text = "程序功能设置窗口。"
     End Sub
 

@@ -23,7 +23,7 @@ Public Class Geju
     ''' <summary>
     ''' Runs on every mouse move over the form, not on activation.
     ''' </summary>
-    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles MyBase.MouseMove
+    Private Sub Form_MouseMove(sender As Object, e As EventArgs) Handles MyBase.MouseMove
         Main_Window.Label_Status.Text = "八字格局判断（试用版）。"
     End Sub
 

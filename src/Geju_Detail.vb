@@ -13,7 +13,7 @@ Public Class Geju_Detail
     ''' <summary>
     ''' Runs on every mouse move over the form.
     ''' </summary>
-    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles Me.MouseMove
+    Private Sub Form_MouseMove(sender As Object, e As EventArgs) Handles Me.MouseMove
         SubMain.Main_Window.Label_Status.Text = "格局详细说明。"
     End Sub
 

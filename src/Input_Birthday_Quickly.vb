@@ -488,7 +488,7 @@ L0:
     ''' <summary>
     ''' Runs on every mouse move over the form, not on activation.
     ''' </summary>
-    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles Me.MouseMove
+    Private Sub Form_MouseMove(sender As Object, e As EventArgs) Handles Me.MouseMove
         Main_Window.Label_Status.Text = "生日（公历/农历）快速输入窗口！"
     End Sub
 

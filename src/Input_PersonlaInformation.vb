@@ -21,7 +21,7 @@ Public Class Input_PersonlaInformation
     ''' <summary>
     ''' Despite its name, this runs on every mouse move over the form surface.
     ''' </summary>
-    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles MyBase.MouseMove
+    Private Sub Form_MouseMove(sender As Object, e As EventArgs) Handles MyBase.MouseMove
         Main_Window.Label_Status.Text = "已保存生日数据调入窗口。"
     End Sub
 

@@ -36,7 +36,7 @@ Public Class Personal_Information_Input_Mainform
         Main_Window.Focus()
     End Sub
 
-    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles Me.MouseMove
+    Private Sub Form_MouseMove(sender As Object, e As EventArgs) Handles Me.MouseMove
         Main_Window.Label_Status.Text = "生日排盘输入窗口：选择公历或农历生日、出生地，然后点击" & vbLQ & "确认日期并排盘" & vbRQ & "。"
     End Sub
 

@@ -21,7 +21,7 @@ Public Class Plate_FlowYears
     ''' <summary>
     ''' Runs on every mouse move over the form, not on activation.
     ''' </summary>
-    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles Me.MouseMove
+    Private Sub Form_MouseMove(sender As Object, e As EventArgs) Handles Me.MouseMove
         Main_Window.Label_Status.Text = "流年盘。"            '改变状态栏的显示内容
     End Sub
  

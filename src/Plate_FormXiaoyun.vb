@@ -19,7 +19,7 @@ Public Class Plate_FormXiaoyun
     ''' Despite its name, this runs on every mouse move over the form, so the status text is
     ''' rewritten whenever the pointer moves.
     ''' </summary>
-    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles Me.MouseMove
+    Private Sub Form_MouseMove(sender As Object, e As EventArgs) Handles Me.MouseMove
         Main_Window.Label_Status.Text = "小运盘。"
     End Sub
 

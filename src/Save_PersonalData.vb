@@ -16,7 +16,7 @@ Public Class Save_PersonalData
     ''' <summary>
     ''' This runs on MouseMove, so the status text updates whenever the pointer moves over the form.
     ''' </summary>
-    Private Sub Form_Activated(sender As Object, e As EventArgs) Handles Me.MouseMove
+    Private Sub Form_MouseMove(sender As Object, e As EventArgs) Handles Me.MouseMove
         Main_Window.Label_Status.Text = "保存生日数据窗口。"
     End Sub
     '由于不允许主窗体最大化，所以就不允许它的子窗体最大化

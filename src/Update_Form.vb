@@ -1,6 +1,6 @@
 Namespace telneria
 Public Class Update_Form
-    Private Sub Plate_Main_Form_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Update_Form_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Hidden rather than closed so the same instance can be shown again.
         If e.CloseReason = CloseReason.UserClosing Then
             e.Cancel = True
