@@ -33,9 +33,11 @@ Module Module_Setting
     Public Setting_GejuPanCanRefresh As Boolean = True            '格局盘是否随时刷新格局盘信息
 
     Sub ReadSettingForAPPstart()
-        ' The file sits under the current user's application data folder. It is opened outside the
-        ' Try, so a failure here skips the reset below.
-        configFile = ConfigurationManager.OpenExeConfiguration(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Xfbz.exe")
+        ' The file sits under the current user's application data folder and is opened by its own
+        ' name, so the Xfbz.exe copy beside it need not exist. A missing file opens empty, and the
+        ' reset below then writes it anew.
+        Dim configMap As New ExeConfigurationFileMap With {.ExeConfigFilename = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\Xfbz.exe.config"}
+        configFile = ConfigurationManager.OpenMappedExeConfiguration(configMap, ConfigurationUserLevel.None)
         Try
             ' ReadSetting returns text, and VB converts it to each field's type here. A missing
             ' key, a Nothing result or text that won't convert throws, and the catch below then

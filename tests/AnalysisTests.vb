@@ -183,6 +183,8 @@ Public Class AnalysisTests
                  frm.setting_ComboBox_Provinces.SelectedItem = "北京市"
                  Assert.Equal("东城区", frm.setting_ComboBox_Countrys.Text)
                  Setting_Sex = "男" : Setting_TrueTime = True : Setting_Province = "" : Setting_Country = "" : Setting_CountryLongitude = 0
+                 '用户文件夹里只缺 Xfbz.exe 时照常读出设置
+                 File.Delete(Path.Combine(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData, "Xfbz.exe"))
                  ReadSettingForAPPstart()
                  Assert.Equal("女", Setting_Sex)
                  Assert.False(Setting_TrueTime)
