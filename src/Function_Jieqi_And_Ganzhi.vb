@@ -545,7 +545,7 @@ L2:
                                 & Days(i).Second
             Else
                 JieqiShuchu(i) = JieQi_YEAR(i) & "-" & Format(JieQi_Month(i), "00") & "-" & Format(Int(JieQi_RI(i)), "00") _
-                                & "  " & Format(JieQi_RI(i) - 1 * Int(JieQi_RI(i) / 1), "hh:mm:ss")
+                                & "  " & Format(Date.FromOADate(JieQi_RI(i) - 1 * Int(JieQi_RI(i) / 1)), "HH:mm:ss")
             End If
         Next
 
@@ -592,7 +592,7 @@ L2:
             year_qiu_To_2100(3, i) = 1574.2 - 556.01 * year_qian2000(3, i) + 71.23472 * year_qian2000(3, i) ^ 2 + 0.319781 * year_qian2000(3, i) ^ 3 - 0.8503463 * year_qian2000(3, i) ^ 4 - 0.005050998 * year_qian2000(3, i) ^ 5 + 0.00835720731 * year_qian2000(3, i) ^ 6
             year_qiu_To_2100(4, i) = 120 - 0.9808 * year_qian2000(4, i) - 0.01532 * year_qian2000(4, i) ^ 2 + year_qian2000(4, i) ^ 3 / 7129
             year_qiu_To_2100(5, i) = 8.83 + 0.1603 * year_qian2000(5, i) - 0.0059285 * year_qian2000(5, i) ^ 2 + 0.00013336 * year_qian2000(5, i) ^ 3 - year_qian2000(5, i) ^ 4 / 1174000
-            year_qiu_To_2100(6, i) = 13.72 - 0.332447 * year_qian2000(6, i) + 0.0068612 * year_qian2000(6, i) ^ 2 + 0.0041116 * year_qian2000(6, i) ^ 3 - 0.00037436 * year_qian2000(6, i) ^ 4
+            year_qiu_To_2100(6, i) = 13.72 - 0.332447 * year_qian2000(6, i) + 0.0068612 * year_qian2000(6, i) ^ 2 + 0.0041116 * year_qian2000(6, i) ^ 3 - 0.00037436 * year_qian2000(6, i) ^ 4 + 0.0000121272 * year_qian2000(6, i) ^ 5 - 0.0000001699 * year_qian2000(6, i) ^ 6 + 0.000000000875 * year_qian2000(6, i) ^ 7
             year_qiu_To_2100(7, i) = 7.62 + 0.5737 * year_qian2000(7, i) - 0.251754 * year_qian2000(7, i) ^ 2 + 0.01680668 * year_qian2000(7, i) ^ 3 - 0.0004473624 * year_qian2000(7, i) ^ 4 + year_qian2000(7, i) ^ 5 / 233174
             year_qiu_To_2100(8, i) = -2.79 + 1.494119 * year_qian2000(8, i) - 0.0598939 * year_qian2000(8, i) ^ 2 + 0.0061966 * year_qian2000(8, i) ^ 3 - 0.000197 * year_qian2000(8, i) ^ 4
             year_qiu_To_2100(9, i) = 21.2 + 0.84493 * year_qian2000(9, i) - 0.0761 * year_qian2000(9, i) ^ 2 + 0.0020936 * year_qian2000(9, i) ^ 3

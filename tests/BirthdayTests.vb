@@ -147,6 +147,18 @@ Public Class BirthdayTests
              End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Solar terms before 1860: 立春 1850 falls near 10:43 Beijing time, and a date in 1800 needs
+    ''' 大雪 of 1799.
+    ''' </summary>
+    <Fact>
+    Public Sub SolarTerms_SetThePillarsBefore1860()
+        OnUI(Sub()
+                 Assert.Equal("庚戌", SizhuGanzhi(#2/4/1850 11:10:00 AM#).Substring(0, 2))
+                 Assert.Equal("庚申戊寅己丑己巳", SizhuGanzhi(#3/1/1800 10:00:00 AM#))
+             End Sub)
+    End Sub
+
     <Fact>
     Public Sub LunarLeapMonth_ConvertsBothWays()
         Assert.Equal(#4/23/2020#, date_NLtoGL(2020, 4, 1))
