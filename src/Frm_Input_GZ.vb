@@ -151,7 +151,7 @@ Public Class Frm_Input_GZ
             ' saved position is left unchanged.
             For row = 0 To RowCount
                 For col = 0 To ColumnCount
-                    Result = Me.DataGridView_Savedata.Rows(row).Cells(col).Value.ToString Like "*" & TextBox_Search.Text.ToString & "*"
+                    Result = InStr(Me.DataGridView_Savedata.Rows(row).Cells(col).Value.ToString, TextBox_Search.Text.ToString) > 0
                     If Result = True Then
                         Exit For
                     End If
@@ -175,7 +175,7 @@ Public Class Frm_Input_GZ
             ' The scan resumes from the saved row and column, not from the top.
             For row = CurrentRowSX To RowCount
                 For col = CurrentColumnSX To ColumnCount
-                    Result = Me.DataGridView_Savedata.Rows(row).Cells(col).Value.ToString Like "*" & TextBox_Search.Text.ToString & "*"
+                    Result = InStr(Me.DataGridView_Savedata.Rows(row).Cells(col).Value.ToString, TextBox_Search.Text.ToString) > 0
 
                     If Result = True Then
                         DataGridView_Savedata.CurrentCell = DataGridView_Savedata.Rows(row).Cells(col)
@@ -221,7 +221,8 @@ Public Class Frm_Input_GZ
 
     Private Sub DataGridView_Savedata_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView_Savedata.CellClick  '初始化当前行号
         ' The search start moves to the clicked cell, so the next search tests that cell itself
-        ' first.
+        ' first. A header click on an empty grid has no current row and changes nothing.
+        If DataGridView_Savedata.CurrentRow Is Nothing Then Exit Sub
         CurrentRowSX = DataGridView_Savedata.CurrentRow.Index
         CurrentColumnSX = DataGridView_Savedata.CurrentCell.ColumnIndex
     End Sub

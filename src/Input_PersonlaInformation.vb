@@ -165,7 +165,7 @@ ContinueFunction:
             ' This start column is re-read each time the inner loop begins. The reset to 0 below
             ' is what makes every row after the resume row start at column 0.
             For ColumnIndex = CurrentColumnSX To ColumnMax
-                If LCase(DataGridView_Savedata.Rows(RowIndex).Cells(ColumnIndex).Value.ToString()) Like "*" & LCase(TextBox_Search.Text.ToString()) & "*" Then  '即已查询到
+                If CellMatchesSearch(DataGridView_Savedata.Rows(RowIndex).Cells(ColumnIndex).Value.ToString()) Then  '即已查询到
                     DataGridView_Savedata.CurrentCell = DataGridView_Savedata.Rows(RowIndex).Cells(ColumnIndex)        '当前单元格
                     ' Offset sums the widths of the columns before ColumnIndex, so it is the matched
                     ' column's left edge. For example, widths 40, 20 and 10 give 60 for column 2.
@@ -205,11 +205,7 @@ ContinueFunction:
     End Sub
 
     Private Function CellMatchesSearch(CellText As String) As Boolean
-        Try
-            Return LCase(CellText) Like "*" & LCase(TextBox_Search.Text.ToString()) & "*"
-        Catch ex As ArgumentException
-            Return False
-        End Try
+        Return InStr(LCase(CellText), LCase(TextBox_Search.Text.ToString())) > 0
     End Function
 
     Private Sub Button_Next_Click(sender As Object, e As EventArgs) Handles Button_Next.Click
@@ -224,6 +220,7 @@ ContinueFunction:
 
     Private Sub DataGridView_Savedata_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView_Savedata.CellClick             '单击单元格
         ' Clicking a cell makes the next search start from that cell, including the cell itself.
+        If DataGridView_Savedata.CurrentRow Is Nothing Then Exit Sub
         CurrentRowSX = DataGridView_Savedata.CurrentRow.Index        '更改起始行号
         CurrentColumnSX = DataGridView_Savedata.CurrentCell.ColumnIndex      '更改起始列号
     End Sub

@@ -29,6 +29,10 @@ Public Class SavedDataTests
                  Dim at As Integer = GridHas(grid, 1, "存干支")
                  Assert.True(at >= 0, "the saved row is not listed")
                  Assert.Equal("甲子丙寅丙寅庚寅", CStr(grid.Rows(at).Cells(3).Value))
+                 '查询文字按原文比较：“[”不再使查询出错
+                 SubMain.ChungzPaipan_Input_GZ.TextBox_Search.Text = "["
+                 SubMain.ChungzPaipan_Input_GZ.Button_Next.PerformClick()
+                 Assert.Equal("未查询到相关内容。", TestProgram.Messages.Last())
                  grid.CurrentCell = grid.Rows(at).Cells(1)
                  SubMain.ChungzPaipan_Input_GZ.ToolStripMenuItem_Input.PerformClick()
                  Assert.Equal("甲子丙寅丙寅庚寅", SubMain.ChungzPaipan_inputForm.TextBox_SizhuInput.Text)
@@ -42,6 +46,8 @@ Public Class SavedDataTests
                  SubMain.ChungzPaipan_Input_GZ.Dispose()
                  SubMain.ChungzPaipan_inputForm.Button_InputPaipan.PerformClick()
                  Assert.Equal(-1, GridHas(SubMain.ChungzPaipan_Input_GZ.DataGridView_Savedata, 1, "存干支"))
+                 '无数据时点列标题（.NET 以行号 -1 引发 CellClick）
+                 GetType(Frm_Input_GZ).GetMethod("DataGridView_Savedata_CellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(SubMain.ChungzPaipan_Input_GZ, {SubMain.ChungzPaipan_Input_GZ.DataGridView_Savedata, New DataGridViewCellEventArgs(0, -1)})
                  SubMain.ChungzPaipan_Input_GZ.Dispose()
                  SubMain.ChungzPaipan_inputForm.Hide()
              End Sub)
@@ -72,6 +78,10 @@ Public Class SavedDataTests
                  SubMain.Input_PersonlaInformation_form.TextBox_Search.Text = "存生日"
                  SubMain.Input_PersonlaInformation_form.Button_FromFirst.PerformClick()
                  Assert.Equal("存生日", CStr(grid.CurrentRow.Cells(1).Value))
+                 '“?”按原文查找，不当作任一字符
+                 SubMain.Input_PersonlaInformation_form.TextBox_Search.Text = "存生?"
+                 SubMain.Input_PersonlaInformation_form.Button_Next.PerformClick()
+                 Assert.Equal("未查询到相关内容。", TestProgram.Messages.Last())
                  Setting_ZeriYesNo = True
                  SubMain.Input_PersonlaInformation_form.Button_ConfirmInput.PerformClick()
                  Setting_ZeriYesNo = False
