@@ -325,6 +325,7 @@ Public Class Frm_Input_GZ
     End Sub
 
     Private Sub ToolStripMenuItem_Delete_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_Delete.Click      '右键菜单，删除所选行
+        If DataGridView_Savedata.CurrentRow Is Nothing Then Exit Sub
         Dim res As Integer = MessageBox.Show("您将要删除选定单元格对应的排盘数据，数据删除后不能恢复，真的要删除吗？", "删除确认", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         Select Case res
             Case DialogResult.OK

@@ -310,6 +310,7 @@ ContinueFunction:
     End Sub
 
     Private Sub ToolStripMenuItem_Delete_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_Delete.Click
+        If DataGridView_Savedata.CurrentRow Is Nothing Then Exit Sub
         Dim Result As DialogResult = MessageBox.Show("您将要删除选定单元格对应的排盘数据，数据删除后不能恢复，真的要删除吗？", "删除确认", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If Result = DialogResult.OK Then
             ' The bound DataRow must be deleted (Mono's RemoveAt leaves it alone) before Savedate

@@ -46,8 +46,9 @@ Public Class SavedDataTests
                  SubMain.ChungzPaipan_Input_GZ.Dispose()
                  SubMain.ChungzPaipan_inputForm.Button_InputPaipan.PerformClick()
                  Assert.Equal(-1, GridHas(SubMain.ChungzPaipan_Input_GZ.DataGridView_Savedata, 1, "存干支"))
-                 '无数据时点列标题（.NET 以行号 -1 引发 CellClick）
+                 '无数据时点列标题（.NET 以行号 -1 引发 CellClick），或右键删除
                  GetType(Frm_Input_GZ).GetMethod("DataGridView_Savedata_CellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(SubMain.ChungzPaipan_Input_GZ, {SubMain.ChungzPaipan_Input_GZ.DataGridView_Savedata, New DataGridViewCellEventArgs(0, -1)})
+                 SubMain.ChungzPaipan_Input_GZ.ToolStripMenuItem_Delete.PerformClick()
                  SubMain.ChungzPaipan_Input_GZ.Dispose()
                  SubMain.ChungzPaipan_inputForm.Hide()
              End Sub)
